@@ -1,0 +1,45 @@
+Imports System.Configuration
+Imports System.IO
+Imports Npgsql
+
+''' <summary>
+''' Loads db/schema.sql and db/sample.sql into the test database, so that each test starts from
+''' the sample data set.
+''' </summary>
+Public Module SampleDatabase
+
+    Public Sub Reload()
+        Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until File.Exists(Path.Combine(folder, "db", "schema.sql"))
+            folder = Path.GetDirectoryName(folder.TrimEnd(Path.DirectorySeparatorChar))
+        Loop
+        Execute("SET client_min_messages = warning;" & File.ReadAllText(Path.Combine(folder, "db", "schema.sql")) & File.ReadAllText(Path.Combine(folder, "db", "sample.sql")))
+    End Sub
+
+    ''' <summary>Runs SQL written by a test, with no values from outside it.</summary>
+    Public Sub Execute(ByVal sql As String)
+        Using connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("LabResult").ConnectionString)
+            connection.Open()
+            Using command As New NpgsqlCommand(sql, connection)
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>The first column of the rows that a test's own SQL selects, as text.</summary>
+    Public Function Values(ByVal sql As String) As List(Of String)
+        Dim result As New List(Of String)
+        Using connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("LabResult").ConnectionString)
+            connection.Open()
+            Using command As New NpgsqlCommand(sql, connection)
+                Using reader As NpgsqlDataReader = command.ExecuteReader()
+                    While reader.Read()
+                        result.Add(Convert.ToString(reader(0), Globalization.CultureInfo.InvariantCulture))
+                    End While
+                End Using
+            End Using
+        End Using
+        Return result
+    End Function
+
+End Module
