@@ -1,12 +1,15 @@
 # Shared by scripts/test.sh and scripts/start.sh: installs what the site needs from Debian's
-# packages, builds it and starts PostgreSQL with the project's database.
+# packages, starts PostgreSQL with the project's database and serves the site from web/ with
+# Mono's FastCGI server behind nginx, both on 127.0.0.1.
 set -euo pipefail
 
 ROOT=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
+RUN=$ROOT/run
 DB_NAME=labresult
 DB_USER=labresult
 DB_PASSWORD=labresult
-export MONO_IOMAP=all
+PACKAGES=(mono-complete mono-fastcgi-server4 nginx postgresql)
+SITE_URL=http://127.0.0.1:8080/
 
 install_packages() {
     local missing=()
@@ -38,4 +41,32 @@ start_database() {
         PGPASSWORD=$DB_PASSWORD psql -h 127.0.0.1 -U "$DB_USER" -d "$DB_NAME" -q -v ON_ERROR_STOP=1 \
             -c "SET client_min_messages = warning" -f "$ROOT/db/schema.sql" -f "$ROOT/db/sample.sql"
     fi
+}
+
+stop_pid_file() {
+    if [ -f "$1" ]; then
+        kill "$(cat "$1")" 2>/dev/null || true
+        rm -f "$1"
+    fi
+}
+
+# Starts (or restarts) the FastCGI server on web/ and nginx in front of it, and waits until
+# the site answers.
+start_site() {
+    mkdir -p "$RUN/tmp"
+    stop_pid_file "$RUN/nginx.pid"
+    stop_pid_file "$RUN/fastcgi.pid"
+    sleep 1
+    setsid nohup fastcgi-mono-server4 /applications=/:"$ROOT/web" /socket=tcp:127.0.0.1:9000 \
+        > "$RUN/fastcgi.log" 2>&1 < /dev/null &
+    echo $! > "$RUN/fastcgi.pid"
+    nginx -p "$RUN/" -c "$ROOT/conf/nginx.conf"
+    for _ in $(seq 60); do
+        if curl -s -o /dev/null -f "${SITE_URL}Login.aspx"; then
+            return 0
+        fi
+        sleep 1
+    done
+    echo "The site did not answer at $SITE_URL; see $RUN/fastcgi.log" >&2
+    return 1
 }

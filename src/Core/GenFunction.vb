@@ -21,7 +21,7 @@ Namespace Cylaza.Mediware.CAS.Core
         Public Sub CheckSession()
             Dim context As HttpContext = HttpContext.Current
             If IsNothing(context.Session("UserCode")) Then
-                context.Response.Redirect("~/Login.aspx?ReturnUrl=" & HttpUtility.UrlEncode(context.Request.RawUrl), True)
+                context.Response.Redirect("~/Login.aspx", True)
             End If
         End Sub
 

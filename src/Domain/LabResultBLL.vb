@@ -35,7 +35,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>The hospitals; an empty code gives all of them.</summary>
         Public Function GetMultiHospitals(ByVal MhCode As String) As DataTable
-            Return Query("SELECT mh_code, mhc_desc FROM hospitals WHERE @code = '' OR mh_code = @code ORDER BY mhc_desc", Param("code", If(MhCode, "")))
+            Return Query("SELECT mh_code, mhc_desc FROM hospitals WHERE @code = '' OR mh_code = @code ORDER BY mh_code", Param("code", If(MhCode, "")))
         End Function
 
         ''' <summary>The procedure groups of the module that the user works with.</summary>
