@@ -88,7 +88,7 @@ INSERT INTO print_blocks VALUES (103, 4, 'ESR', 'ESR', 'Sample haemolysed, recol
 
 INSERT INTO patient_file_categories VALUES (1, 'OutsideReports', 'E');
 
-INSERT INTO outside_attached_files VALUES (104, 2, 'TSH', 'TSH', 1, 'tsh_report.pdf');
+INSERT INTO outside_attached_files VALUES (104, 2, 'TSH', 'TSH', 1, 'tsh_report.txt');
 
 INSERT INTO hospital_settings VALUES ('/srv/scans', '', '', '/scans');
 
