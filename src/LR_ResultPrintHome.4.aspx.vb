@@ -27,10 +27,10 @@ Partial Public Class LR_ResultPrintHome
             Dim tblItems As New Table
 
             tblItems = DirectCast(plhtests.FindControl("tblMasterItems"), Table)
-            ' The header labels are filled from the first header row only. Only PT_NO is checked
-            ' for DBNull.
-            lblPtNo.InnerText = (Dt.Rows(0)("PTC_NAME"))
-            lblPtName.InnerText = IIf(IsDBNull(Dt.Rows(0)("PT_NO")), "", (Dt.Rows(0)("PT_NO")))
+            ' The header labels are filled from the first header row only: lblPtNo with PT_NO,
+            ' lblPtName with PTC_NAME. Only PT_NO is checked for DBNull.
+            lblPtNo.InnerText = IIf(IsDBNull(Dt.Rows(0)("PT_NO")), "", (Dt.Rows(0)("PT_NO")))
+            lblPtName.InnerText = (Dt.Rows(0)("PTC_NAME"))
             lblBillNo.InnerText = (Dt.Rows(0)("BM_NO"))
             lblDeliverdBy.InnerText = Session("UserName")
 

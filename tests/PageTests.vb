@@ -18,3 +18,26 @@ Public Class PrintHomeTests
     End Sub
 
 End Class
+
+''' <summary>The result delivery dialog, shown where the lab prints through it.</summary>
+Public Class ResultDeliveryTests
+
+    Private ReadOnly Browser As New SiteClient
+
+    Public Sub New()
+        SampleDatabase.Reload()
+        SampleDatabase.Execute("UPDATE lab_parameters SET resltdel_inresltprint = 'Y'")
+    End Sub
+
+    <Fact>
+    Public Sub DialogShowsTheBillsPatientNumberAndName()
+        Browser.SignIn("LABADMIN")
+        Browser.TickBills("000101")
+        Browser.Click("btnTempPrint")
+        Assert.Equal("0000001001", Browser.TextOf("lblPtNo"))
+        Assert.Equal("ARUN KUMAR", Browser.TextOf("lblPtName"))
+        Assert.Equal("000101", Browser.TextOf("lblBillNo"))
+        Assert.Contains("SetDialog();", Browser.Page)
+    End Sub
+
+End Class

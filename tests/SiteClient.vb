@@ -46,6 +46,15 @@ Public Class SiteClient
         Return Post(Nothing, fields)
     End Function
 
+    ''' <summary>Ticks the bills with these numbers in the bill list (and no others), as the browser posts btndummy.</summary>
+    Public Function TickBills(ParamArray billNos() As String) As String
+        Dim changes As New Dictionary(Of String, String)
+        For Each bill As Match In Regex.Matches(Page, "name=""([^""]*)\$hidBillNo""[^>]*value=""([^""]*)""")
+            changes(bill.Groups(1).Value & "$chkItems") = If(billNos.Contains(bill.Groups(2).Value), "on", Nothing)
+        Next
+        Return Click("btndummy", changes)
+    End Function
+
     ''' <summary>The form field name of the control whose id ends with the given id.</summary>
     Public Function FieldName(ByVal controlId As String) As String
         Dim m As Match = Regex.Match(Page, "name=""([^""]*\$" & Regex.Escape(controlId) & ")""")
