@@ -164,7 +164,7 @@ Partial Public Class LR_ResultPrintHome
                                     drNewRows("PdSubCode") = dtLabDetailsForEmail.Rows(i).Item("Tsc_Pdcodesub").ToString()
                                     drNewRows("RepType") = dtLabDetailsForEmail.Rows(i).Item("Pdc_Testreptype").ToString()
                                     drNewRows("PgCode") = dtLabDetailsForEmail.Rows(i).Item("PGC_DESC").ToString()
-                                    drNewRows("PTC_EMAIL") = dtLabDetailsForEmail.Rows(i).Item("bmc_email").ToString()
+                                    drNewRows("PTC_EMAIL") = dtLabDetailsForEmail.Rows(i).Item("bmc_email")
                                     drNewRows("PT_NO") = CType(rptItemss.FindControl("hidPatientNo"), HtmlInputHidden).Value
                                     dtBill.Rows.Add(drNewRows.ItemArray)
                                     dtBill.AcceptChanges()
