@@ -9,12 +9,17 @@ Imports Npgsql
 Public Module SampleDatabase
 
     Public Sub Reload()
+        Execute("SET client_min_messages = warning;" & File.ReadAllText(ProjectFile("db", "schema.sql")) & File.ReadAllText(ProjectFile("db", "sample.sql")))
+    End Sub
+
+    ''' <summary>A file of the project checkout that holds the tests.</summary>
+    Public Function ProjectFile(ParamArray parts() As String) As String
         Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until File.Exists(Path.Combine(folder, "db", "schema.sql"))
             folder = Path.GetDirectoryName(folder.TrimEnd(Path.DirectorySeparatorChar))
         Loop
-        Execute("SET client_min_messages = warning;" & File.ReadAllText(Path.Combine(folder, "db", "schema.sql")) & File.ReadAllText(Path.Combine(folder, "db", "sample.sql")))
-    End Sub
+        Return Path.Combine({folder}.Concat(parts).ToArray())
+    End Function
 
     ''' <summary>Runs SQL written by a test, with no values from outside it.</summary>
     Public Sub Execute(ByVal sql As String)

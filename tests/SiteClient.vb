@@ -19,13 +19,14 @@ Public Class SiteClient
     Public Property Url As Uri
 
     Public Function Open(ByVal path As String) As String
-        Return Send(New Uri(BaseUrl, path), Nothing)
+        Page = Send(New Uri(BaseUrl, path), Nothing, Nothing, Url)
+        Return Page
     End Function
 
     ''' <summary>Signs in through the sign-in page and lands on the print home.</summary>
     Public Function SignIn(ByVal userCode As String, Optional ByVal hospital As String = "MH01") As String
         Open("Login.aspx")
-        Return Post("btnSignIn", New Dictionary(Of String, String) From {{"txtUserCode", userCode}, {"cmbHospital", hospital}, {"btnSignIn", "Sign in"}})
+        Return Post(New Dictionary(Of String, String) From {{"txtUserCode", userCode}, {"cmbHospital", hospital}, {"btnSignIn", "Sign in"}})
     End Function
 
     ''' <summary>
@@ -43,7 +44,7 @@ Public Class SiteClient
                 fields(If(FieldName(change.Key), change.Key)) = change.Value
             Next
         End If
-        Return Post(Nothing, fields)
+        Return Post(fields)
     End Function
 
     ''' <summary>Ticks the bills with these numbers in the bill list (and no others), as the browser posts btndummy.</summary>
@@ -53,6 +54,28 @@ Public Class SiteClient
             changes(bill.Groups(1).Value & "$chkItems") = If(billNos.Contains(bill.Groups(2).Value), "on", Nothing)
         Next
         Return Click("btndummy", changes)
+    End Function
+
+    ''' <summary>
+    ''' Opens the report window that the last answer asks for (PrintPreview or SentEmail) in this
+    ''' session, as the browser does, and gives its page; the print home stays the last page.
+    ''' </summary>
+    Public Function OpenPreview() As String
+        Dim preview As Match = Regex.Match(Page, "PrintPreview\('([^']*)'")
+        Dim address As String = If(preview.Success, preview.Groups(1).Value,
+                                   "ResultPrintPreview.aspx?Page=ResultMail&PtNo=" & Regex.Match(Page, "SentEmail\('([^']*)'").Groups(1).Value)
+        Return Send(New Uri(Url, address), Nothing, Nothing)
+    End Function
+
+    ''' <summary>Calls a page method (page path/method name) as the page's script does, and gives its answer.</summary>
+    Public Function CallPageMethod(ByVal path As String, ByVal json As String) As String
+        Dim answer As String = Send(New Uri(BaseUrl, path), json, "application/json; charset=utf-8")
+        Return Regex.Match(answer, """d"":""([^""]*)""").Groups(1).Value
+    End Function
+
+    ''' <summary>Whether the page holds the control whose id ends with the given id.</summary>
+    Public Function Has(ByVal controlId As String) As Boolean
+        Return Regex.IsMatch(Page, "\bid=""[^""]*_" & Regex.Escape(controlId) & """")
     End Function
 
     ''' <summary>The form field name of the control whose id ends with the given id.</summary>
@@ -73,13 +96,14 @@ Public Class SiteClient
         Return WebUtility.HtmlDecode(Regex.Replace(m.Groups(2).Value, "<[^>]*>", "")).Trim()
     End Function
 
-    Private Function Post(ByVal button As String, ByVal changes As Dictionary(Of String, String)) As String
+    Private Function Post(ByVal changes As Dictionary(Of String, String)) As String
         Dim fields As Dictionary(Of String, String) = FormFields()
         For Each change In changes
             fields(change.Key) = change.Value
         Next
         Dim body As String = String.Join("&", fields.Where(Function(f) Not IsNothing(f.Value)).Select(Function(f) Uri.EscapeDataString(f.Key) & "=" & Uri.EscapeDataString(f.Value)))
-        Return Send(New Uri(Url, WebUtility.HtmlDecode(Regex.Match(Page, "<form[^>]*action=""([^""]*)""").Groups(1).Value)), body)
+        Page = Send(New Uri(Url, WebUtility.HtmlDecode(Regex.Match(Page, "<form[^>]*action=""([^""]*)""").Groups(1).Value)), body, "application/x-www-form-urlencoded", Url)
+        Return Page
     End Function
 
     ''' <summary>The fields the browser would send: inputs (ticked boxes only) and selects.</summary>
@@ -103,24 +127,24 @@ Public Class SiteClient
         Return fields
     End Function
 
-    Private Function Send(ByVal address As Uri, ByVal body As String) As String
+    ''' <summary>GETs the address, or POSTs the body to it; landedOn is where redirects ended.</summary>
+    Private Function Send(ByVal address As Uri, ByVal body As String, ByVal contentType As String, Optional ByRef landedOn As Uri = Nothing) As String
         Dim request As HttpWebRequest = CType(WebRequest.Create(address), HttpWebRequest)
         request.CookieContainer = Cookies
         If Not IsNothing(body) Then
             request.Method = "POST"
-            request.ContentType = "application/x-www-form-urlencoded"
+            request.ContentType = contentType
             Dim data As Byte() = Encoding.UTF8.GetBytes(body)
             Using stream As Stream = request.GetRequestStream()
                 stream.Write(data, 0, data.Length)
             End Using
         End If
         Using response As HttpWebResponse = CType(request.GetResponse(), HttpWebResponse)
+            landedOn = response.ResponseUri
             Using reader As New StreamReader(response.GetResponseStream(), Encoding.UTF8)
-                Page = reader.ReadToEnd()
+                Return reader.ReadToEnd()
             End Using
-            Url = response.ResponseUri
         End Using
-        Return Page
     End Function
 
 End Class
