@@ -8,7 +8,7 @@ RUN=$ROOT/run
 DB_NAME=labresult
 DB_USER=labresult
 DB_PASSWORD=labresult
-PACKAGES=(mono-complete mono-fastcgi-server4 nginx postgresql)
+PACKAGES=(curl mono-complete mono-fastcgi-server4 nginx postgresql)
 SITE_URL=http://127.0.0.1:8080/
 
 install_packages() {
