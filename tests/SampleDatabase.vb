@@ -21,10 +21,15 @@ Public Module SampleDatabase
         Return Path.Combine({folder}.Concat(parts).ToArray())
     End Function
 
+    Private Function Open() As NpgsqlConnection
+        Dim connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("LabResult").ConnectionString)
+        connection.Open()
+        Return connection
+    End Function
+
     ''' <summary>Runs SQL written by a test, with no values from outside it.</summary>
     Public Sub Execute(ByVal sql As String)
-        Using connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("LabResult").ConnectionString)
-            connection.Open()
+        Using connection As NpgsqlConnection = Open()
             Using command As New NpgsqlCommand(sql, connection)
                 command.ExecuteNonQuery()
             End Using
@@ -34,8 +39,7 @@ Public Module SampleDatabase
     ''' <summary>The first column of the rows that a test's own SQL selects, as text.</summary>
     Public Function Values(ByVal sql As String) As List(Of String)
         Dim result As New List(Of String)
-        Using connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("LabResult").ConnectionString)
-            connection.Open()
+        Using connection As NpgsqlConnection = Open()
             Using command As New NpgsqlCommand(sql, connection)
                 Using reader As NpgsqlDataReader = command.ExecuteReader()
                     While reader.Read()
