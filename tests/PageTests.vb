@@ -101,6 +101,14 @@ Public Class OpeningTests
     End Sub
 
     <Fact>
+    Public Sub PatientNamesAreListedAsText()
+        SampleDatabase.Execute("UPDATE patients SET ptc_name = '<i>ARUN</i> KUMAR' WHERE pt_no = '0000001001'")
+        Browser.SignIn("LABADMIN")
+        Assert.Contains("&lt;i&gt;ARUN&lt;/i&gt; KUMAR", Browser.Page)
+        Assert.DoesNotContain("<i>ARUN", Browser.Page)
+    End Sub
+
+    <Fact>
     Public Sub RightsDecideTheTypeAndPrintedButtons()
         Dim cases = {
             (Rights:={"RESULT_PRINT_IP"}, Type:="IP", TypeButtons:={"TypeIPButton"}, PrintButtons:={"PrintPendingButton"}),

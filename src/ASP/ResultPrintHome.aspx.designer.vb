@@ -963,7 +963,7 @@ Namespace ASP
         Public Sub __DataBind__control32(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, System.Convert.ToString(Container.DataItem("PTC_NAME"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(System.Convert.ToString(Container.DataItem("PTC_NAME"), CultureInfo.CurrentCulture)))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
