@@ -206,7 +206,7 @@ Partial Public Class LR_ResultPrintHome
                                     ' The SYSADMIN user name sees unverified results without
                                     ' needing the menu right.
                                     If Session("UserName") <> "SYSADMIN" Then
-                                        Dim HasVerifyRights As Integer = dtMenuData.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_UNVERIFIED_RESULT_IN_PRINT_HOME'").Count()
+                                        Dim HasVerifyRights As Integer = If(IsNothing(dtMenuData), 0, dtMenuData.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_UNVERIFIED_RESULT_IN_PRINT_HOME'").Count())
                                         If HasVerifyRights > 0 Then
                                             If rowTest("TSC_RESULT").ToString = " " Then
                                                 lblResult.Text = Server.HtmlEncode(rowTest("TSN_RESULT").ToString)

@@ -613,7 +613,7 @@ Partial Class LR_ResultPrintHome
                                     ' depends on the hidden-result right and otherwise sees the
                                     ' icon.
                                     If Session("UserName") <> "SYSADMIN" Then
-                                        Dim drFilter() As DataRow = dtUserMenuData.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_UNVERIFIED_RESULT_IN_PRINT_HOME'")
+                                        Dim drFilter() As DataRow = If(IsNothing(dtUserMenuData), New DataRow() {}, dtUserMenuData.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_UNVERIFIED_RESULT_IN_PRINT_HOME'"))
                                         If drFilter.Count > 0 Then
                                             If drRow.Item("TSC_NORMTYPE") = "C" Then
                                                 tcResult.Text = Server.HtmlEncode(drRow.Item("TSC_RESULT").ToString())
