@@ -63,6 +63,9 @@ Partial Public Class LR_ResultPrintHome
                         If dtBill.Rows.Count > 0 Then
                             For intCnt As Integer = 0 To dtBill.Rows.Count - 1
 
+                                sbuHoCode = ""
+                                sMobileNo = ""
+                                sReceiverName = ""
                                 dtPatientdetails = obj.GetPatientDetailsFromBillno(CStr(dtBill.Rows(intCnt).Item("ptno")), dtBill.Rows(intCnt).Item("BmNo").ToString(), dtBill.Rows(intCnt).Item("MobileNo").ToString())
                                 If IsNothing(dtPatientdetails) = False AndAlso dtPatientdetails.Rows.Count > 0 Then
                                     If IsDBNull(dtPatientdetails.Rows(0).Item("MH_CODE")) = False Then
