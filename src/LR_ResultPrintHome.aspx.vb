@@ -274,9 +274,9 @@ Partial Public Class LR_ResultPrintHome
                 ' With nothing selected yet, every group is checked, so a first visit starts with
                 ' all of the user's groups.
                 If hdnNSCode.Value <> "" Then
-                    ' This is a substring test on the stored list, so a code that appears inside
-                    ' another selected code also shows as checked.
-                    If hdnNSCode.Value.Contains(dr.Item("PG_CODE").ToString()) Then
+                    ' The stored list is quoted, so each code is matched with its quotes and a
+                    ' code that appears inside another selected code is not checked.
+                    If hdnNSCode.Value.Contains("'" & dr.Item("PG_CODE").ToString() & "'") Then
                         LiChk = " class='Active' "
                         ActiveItem = " checked='checked' "
                         TrackPGCodes = TrackPGCodes & dr.Item("PG_CODE") & ","

@@ -139,6 +139,10 @@ Public Class OpeningTests
         Browser.SignIn("LABTECH")
         Assert.Equal({"'01','02'"}, Browser.ValuesOf("hdnNSCode"))
         Assert.Equal({"01", "02"}, Regex.Matches(Browser.Page, "<li data-Nscode=(\w+)>").Cast(Of Match)().Select(Function(m) m.Groups(1).Value))
+        ' A group granted later, whose code stands inside a chosen one, is not chosen with it.
+        SampleDatabase.Execute("INSERT INTO procedure_groups VALUES ('1', 'SEROLOGY', 4, 'LR'); INSERT INTO user_procedure_groups VALUES ('LABTECH', '1')")
+        Browser.Open("LabResult/ResultPrintHome.aspx")
+        Assert.Equal({"'01','02'"}, Browser.ValuesOf("hdnNSCode"))
     End Sub
 
     <Fact>
