@@ -306,7 +306,7 @@ Partial Class LR_ResultPrintHome
                                     tcChkProGrp.Style.Add("width", "4%")
                                     Dim ProGrpchkTest As HtmlInputCheckBox
                                     ProGrpchkTest = New HtmlInputCheckBox
-                                    ProGrpchkTest.ID = "chkAllProctest_" & h.ToString() & "_" & billincrement.ToString()
+                                    ProGrpchkTest.ID = "chkAllProctest_" & h.ToString() & "_" & al1.Count.ToString()
                                     ProGrpchkTest.Checked = True
                                     ProGrpchkTest.Attributes.Add("data-code", drRow.Item("PG_CODE"))
                                     ProGrpchkTest.Attributes.Add("data-bmcslno", drRow.Item("BMC_SLNO"))
@@ -338,7 +338,7 @@ Partial Class LR_ResultPrintHome
 
                                         Dim GrpchkTest As HtmlInputCheckBox
                                         GrpchkTest = New HtmlInputCheckBox
-                                        GrpchkTest.ID = "chkAllGrptest_" & h.ToString() & "_" & billincrement.ToString()
+                                        GrpchkTest.ID = "chkAllGrptest_" & h.ToString() & "_" & al.Count.ToString()
                                         GrpchkTest.Checked = True
                                         GrpchkTest.Attributes.Add("data-code", drRow.Item("TSC_MAIN_PDCODESUB"))
                                         GrpchkTest.Attributes.Add("data-pgcode", drRow.Item("PG_CODE"))
@@ -409,8 +409,9 @@ Partial Class LR_ResultPrintHome
                                 chkTest = New HtmlInputCheckBox
                                 ' Per-row IDs put the serial first and the header index second.
                                 ' For example, the third row drawn, under the second header (h =
-                                ' 1), is chkTest_3_1. The group checkboxes use the opposite order,
-                                ' and the hidden inputs below use the same suffix as this one.
+                                ' 1), is chkTest_3_1. The group checkboxes put the header index first
+                                ' and their group's count second, and the hidden inputs below use
+                                ' the same suffix as this one.
                                 chkTest.ID = "chkTest_" & billincrement & "_" & h
                                 chkTest.Attributes.Add("data-subcode", drRow.Item("TSC_MAIN_PDCODESUB"))
                                 chkTest.Attributes.Add("data-pgcode", drRow.Item("PG_CODE"))

@@ -273,6 +273,18 @@ Public Class TestTableTests
     End Sub
 
     <Fact>
+    Public Sub GroupsOfOnlyProvisionalTestsLeaveTheNextGroupDrawn()
+        ' Without the provisional right, the biochemistry group of 000103 holds only its
+        ' provisional glucose; haematology follows it.
+        SampleDatabase.Execute("UPDATE bill_tests SET tsc_checked = CASE pd_code WHEN 'UREA' THEN 'Y' ELSE 'N' END WHERE bmc_slno = 103 AND pd_code IN ('UREA', 'HB')")
+        GiveRights("LABTECH", "RESULT_PRINT_IP", "RESULT_PRINT_OP")
+        Browser.SignIn("LABTECH")
+        Browser.Click("btnfilter", Filters(verification:="Partial", groups:="'01','02'"))
+        Browser.TickBills("000103")
+        Assert.Equal({"Haemoglobin: /No [locked]"}, TestRows())
+    End Sub
+
+    <Fact>
     Public Sub BlockedAndOutsideTestsShowTheirIcons()
         Browser.SignIn("LABADMIN")
         Browser.Click("btnfilter", Filters(print:="All", verification:="All"))
