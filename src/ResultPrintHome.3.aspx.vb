@@ -304,6 +304,10 @@ Partial Class LR_ResultPrintHome
             DTRst.Columns.Add("InterPrint")
             DTRst.Columns.Add("SMC_SLNO")
             Dim dtHead As DataTable = ViewState("HeaderTable")
+            If IsNothing(dtHead) Then
+                _genFn.RunScript(Me, "ShowError('Warning','No selection found');", False)
+                Exit Sub
+            End If
             Dim Iceil As Double = Val(ViewState("TotalCount"))
             For head As Integer = 0 To dtHead.Rows.Count - 1
                 For Cnt As Integer = 1 To Iceil
