@@ -124,6 +124,7 @@ Partial Public Class LR_ResultPrintHome
 
         Catch ex As Exception
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFn.RunScript(Me, "ShowError('Error','Something wrong happens ');", True)
         End Try
     End Sub
 
@@ -225,6 +226,7 @@ Partial Public Class LR_ResultPrintHome
 
         Catch ex As Exception
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFn.RunScript(Me, "ShowError('Error','Something wrong happens ');", True)
         End Try
     End Sub
 
