@@ -99,7 +99,7 @@ Partial Public Class LR_ResultPrintHome
                                             End If
                                         Next
                                     End If
-                                    sUrl = sURLPath & "?AuthId=YOUR_AUTH_ID&Mobileno=" & sMobileNo & "&receivername=" & sReceiverName & "&HoCode=" & sbuHoCode & "&ptno=" & sPatientNo & "&sUrlpath=" & sHost & "&Pdcode=" & _genFn.GetEncriptData(sPdCode, "A") & "&BmcSlno=" & _genFn.GetEncriptData(sBmcSlno, "A")
+                                    sUrl = sURLPath & "?AuthId=YOUR_AUTH_ID&Mobileno=" & System.Web.HttpUtility.UrlEncode(sMobileNo) & "&receivername=" & System.Web.HttpUtility.UrlEncode(sReceiverName) & "&HoCode=" & System.Web.HttpUtility.UrlEncode(sbuHoCode) & "&ptno=" & System.Web.HttpUtility.UrlEncode(sPatientNo) & "&sUrlpath=" & System.Web.HttpUtility.UrlEncode(sHost) & "&Pdcode=" & System.Web.HttpUtility.UrlEncode(_genFn.GetEncriptData(sPdCode, "A")) & "&BmcSlno=" & System.Web.HttpUtility.UrlEncode(_genFn.GetEncriptData(sBmcSlno, "A"))
                                     _genFn.AddToLogFile(sUrl.Replace("AuthId=YOUR_AUTH_ID", "AuthId=***"), Nothing, "", "")
                                     If _genFn.SendRequest(sUrl, "", "GET", sResponse, Nothing) = True Then
                                         If sResponse = "Message Sent Successfully" Then
