@@ -246,7 +246,7 @@ Partial Public Class LR_ResultPrintHome
 
 
                                 Dim CheckBoxCell As New TableCell
-                                ThSelectAll.Style.Add("width", "2%")
+                                CheckBoxCell.Style.Add("width", "2%")
                                 Dim chkTest As New HtmlInputCheckBox()
                                 ' slno is not reset per bill, so the slno/header suffix is unique
                                 ' across the whole table. Every hidden input in this row shares

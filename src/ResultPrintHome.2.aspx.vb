@@ -403,7 +403,7 @@ Partial Class LR_ResultPrintHome
                                     trTest.Attributes.Add("style", "background:rgb(169, 226, 255)")
                                 End If
                                 Dim tcChkTest As New TableCell
-                                tdChkAll.Style.Add("width", "4%")
+                                tcChkTest.Style.Add("width", "4%")
 
                                 Dim chkTest As HtmlInputCheckBox
                                 chkTest = New HtmlInputCheckBox
