@@ -44,6 +44,7 @@ Partial Class LR_ResultPrintHome
                     If ToDate.Ticks = 0 Then
                         txtTdate.Focus()
                     End If
+                    Exit Sub
                 End If
             Else
                 _genFn.ConvertToDate(txtFdate.Value + " 00:00", FromDate, "dd/MM/yyyy HH:mm")
