@@ -116,7 +116,8 @@ Partial Class LR_ResultPrintHome
                         RptDetails.DataSource = New DataView(dr.CopyToDataTable).ToTable(True, TempcolName).Select("", "BMD_DATE DESC").CopyToDataTable
                         RptDetails.DataBind()
                     Else
-                        RptDetails.DataSource = New DataView(dr.CopyToDataTable.Select("[PTC_PTTYPE] NOT IN('VI','VV')").CopyToDataTable).ToTable(True, TempcolName).Select("", "BMD_DATE DESC").CopyToDataTable
+                        Dim drNonVip() As DataRow = dr.CopyToDataTable.Select("[PTC_PTTYPE] NOT IN('VI','VV')")
+                        RptDetails.DataSource = If(drNonVip.Count > 0, New DataView(drNonVip.CopyToDataTable).ToTable(True, TempcolName).Select("", "BMD_DATE DESC").CopyToDataTable, New DataTable)
                         RptDetails.DataBind()
                     End If
 
