@@ -24,9 +24,6 @@ Partial Public Class LR_ResultPrintHome
                 Exit Sub
             End If
 
-            Dim tblItems As New Table
-
-            tblItems = DirectCast(plhtests.FindControl("tblMasterItems"), Table)
             ' The header labels are filled from the first header row only: lblPtNo with PT_NO,
             ' lblPtName with PTC_NAME. Only PT_NO is checked for DBNull.
             lblPtNo.InnerText = IIf(IsDBNull(Dt.Rows(0)("PT_NO")), "", (Dt.Rows(0)("PT_NO")))
@@ -53,7 +50,6 @@ Partial Public Class LR_ResultPrintHome
             Dim Item As ResultDelivery
             Dim Row As DataRow
             Dim Dt As DataTable
-            Dim PDateTime As Date
             Dim chk As UI.HtmlControls.HtmlInputCheckBox
             Dim hidstat As UI.HtmlControls.HtmlInputHidden
             Dim dv As DataView
@@ -63,7 +59,6 @@ Partial Public Class LR_ResultPrintHome
             Dim Itm As ReadyToDeliverResults
             Dim uniquedata As DataTable
             Dim Result As Object
-            Table = New Table
             ' The dialog script is registered before validation, so it is also sent when the
             ' method exits early.
             _genFn.RunScript(Me, "SetDialog()", True)
@@ -102,10 +97,8 @@ Partial Public Class LR_ResultPrintHome
             ' "chkTest_2_0". Keep this order in step with the IDs the table is built with.
             For cnt As Integer = 0 To Dt.Rows.Count - 1
                 For i As Integer = 1 To TotNoOfTests
-                    chk = New UI.HtmlControls.HtmlInputCheckBox
                     chk = DirectCast(Table.FindControl("chkTest_" & i & "_" & cnt), UI.HtmlControls.HtmlInputCheckBox)
 
-                    hidstat = New UI.HtmlControls.HtmlInputHidden
                     hidstat = DirectCast(Table.FindControl("hidresstat_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden)
                     ' A slot without both a checkbox and a status field is skipped, so gaps in the
                     ' grid are allowed.
@@ -123,8 +116,7 @@ Partial Public Class LR_ResultPrintHome
                             Item.DeliveredTo = txtDeliveredTo.Value.Trim
                             ' Date.Now is read once per item, so items saved together can carry
                             ' slightly different times.
-                            PDateTime = Date.Now
-                            Item.DeliveredTime = PDateTime
+                            Item.DeliveredTime = Date.Now
                             Item.TSCtransmode = "I"
                             Item.TSCtype = "LAB"
                             ResultDeliveryList.Add(Item)
@@ -187,8 +179,6 @@ Partial Public Class LR_ResultPrintHome
     <WebMethod()>
     Public Shared Function CallPatient(Ptid As String, Billslno As String) As String
         Try
-            Dim RadParam As New RadiologyParameterDTO()
-
             ' This is a shared page method with no page instance, so the session is read through
             ' HttpContext. The returned codes are "E" for no logged-in user, "NO" for no room, "S"
             ' for saved and "F" for a failed save or any exception.
@@ -196,7 +186,6 @@ Partial Public Class LR_ResultPrintHome
                 Return "E"
 
             End If
-            Dim usc As String = System.Web.HttpContext.Current.Session("UserCode")
             Dim Hocode As String = System.Web.HttpContext.Current.Session("HoCode")
             Dim datas As DataTable
             datas = New LabResultBLL().GetRoomsforlabResult(Hocode)
@@ -215,7 +204,6 @@ Partial Public Class LR_ResultPrintHome
 
         Catch ex As Exception
             Return "F"
-        Finally
         End Try
     End Function
 
@@ -231,7 +219,6 @@ Partial Public Class LR_ResultPrintHome
             Dim TotNoOfTests As Double
             Dim chk As UI.HtmlControls.HtmlInputCheckBox
             Dim hidstat As UI.HtmlControls.HtmlInputHidden
-            Table = New Table
             Table = DirectCast(plhtests.FindControl("tblItem"), Table)
 
             PrntDt = New DataTable
@@ -257,10 +244,8 @@ Partial Public Class LR_ResultPrintHome
             For cnt As Integer = 0 To HeaderDt.Rows.Count - 1
                 For i As Integer = 1 To TotNoOfTests
 
-                    chk = New UI.HtmlControls.HtmlInputCheckBox
                     chk = DirectCast(Table.FindControl("chkTest_" & i & "_" & cnt), UI.HtmlControls.HtmlInputCheckBox)
 
-                    hidstat = New UI.HtmlControls.HtmlInputHidden
                     hidstat = DirectCast(Table.FindControl("hidresstat_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden)
 
                     If Not IsNothing(chk) And Not IsNothing(hidstat) Then
@@ -315,7 +300,6 @@ Partial Public Class LR_ResultPrintHome
                     If Result Then
                         _genFn.ConvertToDate(txtFdate.Value, FromDate, "dd/MM/yyyy")
                         _genFn.ConvertToDate(txtTdate.Value, ToDate, "dd/MM/yyyy")
-                        Dim PrnType As String = ""
                         _genFn.RunScript(Me, "PrintPreview('" & Url & "');", True)
                     End If
                 End If
@@ -335,32 +319,27 @@ Partial Public Class LR_ResultPrintHome
                 ' In single-page mode the selection column is hidden, and rows are selected by
                 ' clicking them instead.
                 If _SinglePagePrint = 1 Then
-                    Dim tdselect As New HtmlTableCell
-                    tdselect = DirectCast(e.Item.FindControl("tdselhead"), HtmlTableCell)
+                    Dim tdselect As HtmlTableCell = DirectCast(e.Item.FindControl("tdselhead"), HtmlTableCell)
                     tdselect.Style.Add("display", "none")
 
                 End If
                 ' When hidCallPatientReq holds "N", the call-patient column is hidden in both the
                 ' header and the rows.
                 If hidCallPatientReq.Value = "N" Then
-                    Dim TdCallPatientHeader As New HtmlTableCell
-                    TdCallPatientHeader = DirectCast(e.Item.FindControl("TdCallPatientHeader"), HtmlTableCell)
+                    Dim TdCallPatientHeader As HtmlTableCell = DirectCast(e.Item.FindControl("TdCallPatientHeader"), HtmlTableCell)
                     TdCallPatientHeader.Style.Add("display", "none")
                 End If
             End If
             If e.Item.ItemType = ListItemType.Item Or e.Item.ItemType = ListItemType.AlternatingItem Then
                 If _SinglePagePrint = 1 Then
-                    Dim tddata As New HtmlTableCell
-                    tddata = DirectCast(e.Item.FindControl("tddata"), HtmlTableCell)
+                    Dim tddata As HtmlTableCell = DirectCast(e.Item.FindControl("tddata"), HtmlTableCell)
                     tddata.Style.Add("display", "none")
-                    Dim trdata As New HtmlTableRow
-                    trdata = DirectCast(e.Item.FindControl("trdata"), HtmlTableRow)
+                    Dim trdata As HtmlTableRow = DirectCast(e.Item.FindControl("trdata"), HtmlTableRow)
                     trdata.Attributes.Add("onclick", "ClickTr(this);")
                 End If
 
                 If hidCallPatientReq.Value = "N" Then
-                    Dim tdItemBtn As New HtmlTableCell
-                    tdItemBtn = DirectCast(e.Item.FindControl("tdItemBtn"), HtmlTableCell)
+                    Dim tdItemBtn As HtmlTableCell = DirectCast(e.Item.FindControl("tdItemBtn"), HtmlTableCell)
                     tdItemBtn.Style.Add("display", "none")
                 End If
             End If

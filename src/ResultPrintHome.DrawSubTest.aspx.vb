@@ -53,7 +53,6 @@ Partial Class LR_ResultPrintHome
         chkAllTest.ID = "chkAllTest"
         chkAllTest.Attributes.Add("onclick", "CheckAllTest(this)")
         tdChkAll.Controls.Add(chkAllTest)
-        TRH.TableSection = TableRowSection.TableHeader
         TRH.Controls.Add(tdChkAll)
 
         Dim TD As New TableHeaderCell
@@ -87,7 +86,7 @@ Partial Class LR_ResultPrintHome
         Dim ResultHideCount As Integer = 0
         ' Both rights start off and are only granted by matching menu entries; a missing or empty
         ' menu table leaves them off.
-        Dim dtUserMenuData As DataTable = New MenuBLL().GetUserMenuData(CType(Session("HoCode"), String), CType(Session("UserCode"), String), CType(Session("UserName"), String), "LR", "S", "")
+        Dim dtUserMenuData As DataTable = New MenuBLL().GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
 
         If Not IsNothing(dtUserMenuData) Then
             If dtUserMenuData.Rows.Count > 0 Then
@@ -121,7 +120,7 @@ Partial Class LR_ResultPrintHome
         Dim ftppword As String = ""
         Dim webpath As String = ""
         Dim settings As New SettingsBLL
-        Dim data As New HospitalSettingsDto
+        Dim data As HospitalSettingsDto
         data = settings.GetHospitalSettings()
         If Not IsNothing(DtData) Then
             If DtData.Rows.Count > 0 Then
@@ -153,7 +152,7 @@ Partial Class LR_ResultPrintHome
                         TC.Style.Add("background-color", "#dddddd8f")
                         TC.Attributes.Add("class", "EnableSelection")
                         TC.Text = "<div style='float:left;'><b>Bill#  </b>" & Server.HtmlEncode(dtHeaderTable.Rows(h)("BM_NO").ToString()) & " <b>Sample#  </b>" & Server.HtmlEncode(dtHeaderTable.Rows(h)("SMC_SLNO").ToString()) & " <b>Patient ID </b>" & Server.HtmlEncode(dtHeaderTable.Rows(h)("PT_NO").ToString()) & " - " & "</div>" & "<div style='max-width:150px;overflow:hidden;text-overflow:ellipsis;float:left;' >" & Server.HtmlEncode(dtHeaderTable.Rows(h)("PTC_NAME").ToString()) & "</div>"
-                        Dim dtScan As New DataTable
+                        Dim dtScan As DataTable
                         Dim outsidestrHttpPath As String = ""
                         Dim outsidestrftpPath As String = ""
                         ' Without a patient number, the outside-report paths stay empty, so
@@ -227,7 +226,7 @@ Partial Class LR_ResultPrintHome
                         Else
                             strStatusCheckAll = "'Y'"
                         End If
-                        Dim dt As New DataTable
+                        Dim dt As DataTable
                         dt = New LabResultBLL().GetTestForPrint(dtHeaderTable.Rows(h)("BMC_SLNO").ToString(), strStatusCheckAll)
                         ' Keeps tests whose own outlet or from-outlet is the session lab.
                         ' Session("LbCode") must be set, since ToString is called on it.
@@ -502,9 +501,8 @@ Partial Class LR_ResultPrintHome
                                 ' rendered. The block reason and user go in data attributes, with
                                 ' a fixed text when no block record exists.
                                 If (drRow.Item("TSC_PRINTED") = "B") Then
-                                    Dim dblabResult As New LabResultBLL
-                                    Dim dtblkDet As New DataTable
-                                    dtblkDet = dblabResult.GetPrintBlockDetails(drRow.Item("BMC_SLNO"), drRow.Item("BMC_CNT"), drRow.Item("PD_CODE"), drRow.Item("TSC_PDCODESUB"))
+                                    Dim dtblkDet As DataTable
+                                    dtblkDet = New LabResultBLL().GetPrintBlockDetails(drRow.Item("BMC_SLNO"), drRow.Item("BMC_CNT"), drRow.Item("PD_CODE"), drRow.Item("TSC_PDCODESUB"))
                                     Dim oImg As New HtmlImage
                                     oImg.Src = "../img/PrintBlock.png"
                                     oImg.Height = "16"
@@ -569,7 +567,7 @@ Partial Class LR_ResultPrintHome
                                                 strOutsideFilepath = outsidestrHttpPath & strOutSideFileName
                                             End If
                                         End If
-                                        oOutsideImg.Attributes.Add("data-virtualpath", strOutsideFilepath.ToString())
+                                        oOutsideImg.Attributes.Add("data-virtualpath", strOutsideFilepath)
                                         oOutsideImg.Attributes.Add("class", "outSideTest NewButton")
                                     Else
                                         oOutsideImg.Attributes.Add("data-virtualpath", "Nothing")
@@ -656,7 +654,7 @@ Partial Class LR_ResultPrintHome
                                     Case "P"
                                         cVerify = "Provisional"
                                 End Select
-                                tcVerify.Text = cVerify.ToString()
+                                tcVerify.Text = cVerify
                                 trTest.Controls.Add(tcVerify)
 
                                 Dim tcInterpretation As New TableCell

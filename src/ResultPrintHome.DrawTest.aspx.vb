@@ -68,10 +68,9 @@ Partial Public Class LR_ResultPrintHome
         RowHeader.Controls.Add(ThInterpretation)
         TblTest.Controls.Add(RowHeader)
 
-        Dim MBL As New MenuBLL
         Dim dtMenuData As DataTable
         ' User rights for the LR module; each right is matched by its CMENU_UNIQUEID.
-        dtMenuData = MBL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
+        dtMenuData = New MenuBLL().GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
 
         Dim IsHasAccess As Integer
         Dim IsHasHiddenAccess As Integer
@@ -124,7 +123,7 @@ Partial Public Class LR_ResultPrintHome
                         row.Controls.Add(cell)
 
                         TblTest.Controls.Add(row)
-                        Dim DtxBill_Test As New DataTable
+                        Dim DtxBill_Test As DataTable
                         Dim ResultStatus As String
                         ' hidPrint picks which TSC_PRINTED states are fetched: "Pending" gives N,
                         ' "All" gives N, Y and B, and anything else, including empty, gives Y
@@ -241,7 +240,7 @@ Partial Public Class LR_ResultPrintHome
                                     Case "P"
                                         str = "Provisional"
                                 End Select
-                                lblResultStatus.Text = str.ToString
+                                lblResultStatus.Text = str
                                 row1.Controls.Add(lblResultStatus)
 
 
@@ -313,9 +312,8 @@ Partial Public Class LR_ResultPrintHome
                                 ' One blocked row unticks and disables select-all for the whole
                                 ' table.
                                 If rowTest("TSC_PRINTED") = "B" Then
-                                    Dim LBL As New LabResultBLL()
-                                    Dim DtBlock As New DataTable
-                                    DtBlock = LBL.GetPrintBlockDetails(rowTest("BMC_SLNO"), rowTest("BMC_CNT"), rowTest("PD_CODE"), rowTest("TSC_PDCODESUB"))
+                                    Dim DtBlock As DataTable
+                                    DtBlock = New LabResultBLL().GetPrintBlockDetails(rowTest("BMC_SLNO"), rowTest("BMC_CNT"), rowTest("PD_CODE"), rowTest("TSC_PDCODESUB"))
                                     Dim ImgBlocked As New HtmlImage()
                                     ImgBlocked.Src = "../img/PrintBlock.png"
                                     ImgBlocked.Height = "16"

@@ -16,15 +16,14 @@ Partial Class LR_ResultPrintHome
             divNoData.Visible = False
             plhtests.Controls.Clear()
             Dim dtBills As DataTable
-            Dim dt, dtMenuData As DataTable
+            Dim dtMenuData As DataTable
             Dim Filterexpression As String
             Dim Sortstring As String
             Dim bRights As Boolean = False
             _genFn.AddToLogFile("Before Rights", Nothing, "", "")
-            dt = New MenuBLL().GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
+            dtMenuData = New MenuBLL().GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
             _genFn.AddToLogFile("After Rights", Nothing, "", "")
-            If IsNothing(dt) = False AndAlso dt.Rows.Count > 0 Then
-                dtMenuData = dt
+            If IsNothing(dtMenuData) = False AndAlso dtMenuData.Rows.Count > 0 Then
                 Dim menucnt As Integer = dtMenuData.Select("[CMENU_UNIQUEID]='ALLOW_VVIP_LABRESULT'").Count
                 If menucnt > 0 Then
                     bRights = True
@@ -153,8 +152,6 @@ Partial Class LR_ResultPrintHome
                     RptDetails.DataSource = New DataTable
                     RptDetails.DataBind()
 
-                    If from.Length > 0 Then
-                    End If
                     spnip.InnerText = 0
                     spnopcount.InnerText = 0
                     spnmlc.InnerText = 0
@@ -211,7 +208,6 @@ Partial Class LR_ResultPrintHome
 
     Private Sub LoadTest(Optional ByVal BillNo As String = "")
         Dim Type As String = ""
-        Dim strSortExpClm As String = "[TSC_URGENT]"
         Dim nsCode As String
         Select Case hidPrint.Value
             Case "All"

@@ -24,7 +24,7 @@ Partial Class LR_ResultPrintHome
 
     Protected Sub btnpreview_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnpreview.ServerClick
         Try
-            Dim tblitem As New Table()
+            Dim tblitem As Table
             tblitem = plhtests.FindControl("tblItem")
             Dim drRst As DataRow
             Dim DTRst As New DataTable()
@@ -46,11 +46,11 @@ Partial Class LR_ResultPrintHome
             Dim Iceil As Double = Val(ViewState("TotalCount"))
             For head As Integer = 0 To dtHead.Rows.Count - 1
                 For Cnt As Integer = 1 To Iceil
-                    Dim chk As New HtmlInputCheckBox()
-                    Dim mychk As New HtmlInputCheckBox()
+                    Dim chk As HtmlInputCheckBox
+                    Dim mychk As HtmlInputCheckBox
                     chk = tblitem.FindControl("chkTest_" & Cnt & "_" & head)
                     mychk = tblitem.FindControl("chkShowInpterpretationInprint_" & Cnt & "_" & head)
-                    Dim hid As New HtmlInputHidden()
+                    Dim hid As HtmlInputHidden
                     hid = tblitem.FindControl("hidresstat_" & Cnt & "_" & head)
                     If Not IsNothing(chk) And Not IsNothing(hid) Then
                         If chk.Checked = True AndAlso hid.Value <> "N" Then
@@ -150,7 +150,7 @@ Partial Class LR_ResultPrintHome
 
     Protected Sub btnprint_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnprint.ServerClick
         Try
-            Dim tblitem As New Table()
+            Dim tblitem As Table
             tblitem = plhtests.FindControl("tblItem")
             Dim drRst As DataRow
             Dim DTRst As New DataTable()
@@ -171,11 +171,11 @@ Partial Class LR_ResultPrintHome
             Dim Iceil As Double = Val(ViewState("TotalCount"))
             For head As Integer = 0 To dtHead.Rows.Count - 1
                 For Cnt As Integer = 1 To Iceil
-                    Dim chk As New HtmlInputCheckBox()
-                    Dim mychk As New HtmlInputCheckBox()
+                    Dim chk As HtmlInputCheckBox
+                    Dim mychk As HtmlInputCheckBox
                     chk = tblitem.FindControl("chkTest_" & Cnt & "_" & head)
                     mychk = tblitem.FindControl("chkShowInpterpretationInprint_" & Cnt & "_" & head)
-                    Dim hid As New HtmlInputHidden()
+                    Dim hid As HtmlInputHidden
                     hid = tblitem.FindControl("hidresstat_" & Cnt & "_" & head)
                     If Not IsNothing(chk) And Not IsNothing(hid) Then
                         If chk.Checked = True And hid.Value <> "N" Then
@@ -224,8 +224,6 @@ Partial Class LR_ResultPrintHome
                 If TypeOf rtnVal Is Boolean AndAlso CType(rtnVal, Boolean) Then
                     _genFn.ConvertToDate(txtFdate.Value, FromDate, "dd/MM/yyyy")
                     _genFn.ConvertToDate(txtTdate.Value, ToDate, "dd/MM/yyyy")
-                    Dim strcompany As String = ""
-
                     _genFn.RunScript(Me, "PrintPreview('" + strPrint + "','Y');", True)
                 End If
             End If
@@ -251,12 +249,11 @@ Partial Class LR_ResultPrintHome
         Dim patientname As String = txtadvptname.Value
         Dim sampleno As String = txtadvsampleno.Value
         If txtadvbillno.Value.Trim.Length > 0 Then
-            txtadvbillno.Value = txtadvbillno.Value.ToString.PadLeft(6, "0"c)
+            txtadvbillno.Value = txtadvbillno.Value.PadLeft(6, "0"c)
         End If
         Dim billno As String = txtadvbillno.Value
         Dim ipno As String = txtadvipno.Value
         Dim mobileno As String = txtMobileNo.Value
-        Dim _clinicCode As String = cmbClinic.Value
         Dim _serviceNo As String = txtSeriveNo.Value
         If _patientno.Trim.Length > 0 Then
             _filtercondition = _filtercondition & "AND PT_NO = '" & _patientno.ToUpper.Replace("'", "''") & "' "
@@ -280,8 +277,7 @@ Partial Class LR_ResultPrintHome
         If _serviceNo.Trim.Length > 0 Then
             _filtercondition = _filtercondition & " AND PTC_SERVNO  LIKE '%" & _serviceNo.Trim.ToUpper.Replace("'", "''") & "%' "
         End If
-        Dim strfilter As String = _filtercondition.ToString()
-        Return strfilter
+        Return _filtercondition
     End Function
 
     Protected Sub btnprinted_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnprinted.ServerClick
@@ -290,7 +286,7 @@ Partial Class LR_ResultPrintHome
 
     Public Sub Resultprinting(Optional ByVal PrintStat As Char = "D"c)
         Try
-            Dim tblitem As New Table()
+            Dim tblitem As Table
             tblitem = plhtests.FindControl("tblItem")
             Dim drRst As DataRow
             Dim DTRst As New DataTable()
@@ -311,11 +307,11 @@ Partial Class LR_ResultPrintHome
             Dim Iceil As Double = Val(ViewState("TotalCount"))
             For head As Integer = 0 To dtHead.Rows.Count - 1
                 For Cnt As Integer = 1 To Iceil
-                    Dim chk As New HtmlInputCheckBox()
-                    Dim mychk As New HtmlInputCheckBox()
+                    Dim chk As HtmlInputCheckBox
+                    Dim mychk As HtmlInputCheckBox
                     chk = tblitem.FindControl("chkTest_" & Cnt & "_" & head)
                     mychk = tblitem.FindControl("chkShowInpterpretationInprint_" & Cnt & "_" & head)
-                    Dim hid As New HtmlInputHidden()
+                    Dim hid As HtmlInputHidden
                     hid = tblitem.FindControl("hidresstat_" & Cnt & "_" & head)
                     If Not IsNothing(chk) And Not IsNothing(hid) Then
                         If chk.Checked = True And hid.Value <> "N" Then
@@ -358,7 +354,7 @@ Partial Class LR_ResultPrintHome
             If DTRst.Rows.Count > 0 Then
                 Dim dview As New DataView(DTRst)
                 Dim dtResult As DataTable = dview.ToTable(True, "BmcSlno", "BmcCnt", "PdCode", "PdSubCode")
-                Dim rtnVal As Object = New LabResultBLL().InsertDupPrintLog(dtResult, "Y")
+                Call New LabResultBLL().InsertDupPrintLog(dtResult, "Y")
                 _genFn.RunScript(Me, "PrintPreview('" + strPrint + "');", True)
             End If
         Catch ex As Exception

@@ -10,20 +10,17 @@ Partial Public Class LR_ResultPrintHome
         Try
             hidnPtNo.Value = hidnPtNo.Value.Replace("'", "")
             Dim sPatientNo As String = hidnPtNo.Value.Trim.Replace(",", "','")
-            Dim sMessageSent As String = ""
             Dim obj As New BillingBLL
             Dim sbuHoCode As String = ""
             Dim sMobileNo As String = ""
             Dim sReceiverName As String = ""
             Dim sUrl As String = ""
-            Dim sPgCode As String = ""
             Dim sPdCode As String = ""
             Dim sBmcSlno As String = ""
             Dim sResponse As String = ""
-            If sPatientNo.ToString.Trim.Length > 0 Then
-                Dim objSb As New System.Text.StringBuilder
+            If sPatientNo.Trim.Length > 0 Then
                 Dim objPat As New PatientBLL
-                Dim dt As New DataTable
+                Dim dt As DataTable
                 dt = objPat.GetPatientById(sPatientNo, "", "", "", "")
                 If dt.Rows.Count > 0 Then
 
@@ -59,7 +56,7 @@ Partial Public Class LR_ResultPrintHome
                         Dim dt_mobappsettings As DataTable = New PortalUserBLL().GetMobAppSettings()
                         Dim sHost As String = dt_mobappsettings.Rows(0).Item("MSC_HOSTIPADDRESS").ToString()
                         Dim sURLPath As String = dt_mobappsettings.Rows(0).Item("msc_chatbotSendURL").ToString()
-                        Dim dtPatientdetails As DataTable = New DataTable()
+                        Dim dtPatientdetails As DataTable
                         If dtBill.Rows.Count > 0 Then
                             For intCnt As Integer = 0 To dtBill.Rows.Count - 1
 
@@ -79,7 +76,6 @@ Partial Public Class LR_ResultPrintHome
                                     End If
                                 End If
                                 Dim dtpattest As DataTable
-                                dtpattest = New DataTable
                                 sPatientNo = CStr(dtBill.Rows(intCnt).Item("ptno"))
                                 dtpattest = New PortalUserBLL().GetLabBillDetailsChatbot(dtBill.Rows(intCnt).Item("BmNo").ToString(), CStr(dtBill.Rows(intCnt).Item("ptno")), "", sbuHoCode, "", "", "", "")
                                 sPdCode = ""
@@ -134,10 +130,9 @@ Partial Public Class LR_ResultPrintHome
             Dim sPatientNo As String = hidnPtNo.Value.Trim.Replace(",", "','")
             Dim sMailID As String
             Dim objBillNo As String = ""
-            If sPatientNo.ToString.Trim.Length > 0 Then
-                Dim objSb As New System.Text.StringBuilder
+            If sPatientNo.Trim.Length > 0 Then
                 Dim objPat As New PatientBLL
-                Dim dt As New DataTable
+                Dim dt As DataTable
                 dt = objPat.GetPatientById(sPatientNo, "", "", "", "")
                 If dt.Rows.Count > 0 Then
 
@@ -157,7 +152,6 @@ Partial Public Class LR_ResultPrintHome
                             Dim drNewRows As DataRow
                             Dim dtLabDetailsForEmail As DataTable
                             drNewRows = dtBill.NewRow()
-                            dtLabDetailsForEmail = New DataTable
                             dtLabDetailsForEmail = New PortalUserBLL().GetLabDetailsForEmail(CType(rptItemss.FindControl("hidBillSlno"), HtmlInputHidden).Value, CType(rptItemss.FindControl("hidPatientNo"), HtmlInputHidden).Value)
                             If dtLabDetailsForEmail.Rows.Count > 0 Then
                                 For i As Integer = 0 To dtLabDetailsForEmail.Rows.Count - 1

@@ -208,7 +208,7 @@ Partial Public Class LR_ResultPrintHome
 
     Private Sub LoadClinic()
         Try
-            Dim dtClinic As DataTable = New DataTable
+            Dim dtClinic As DataTable
             Dim ObjBLLLabResult As New LabResultBLL
             dtClinic = ObjBLLLabResult.GetMultiHospitals("")
             ' If GetMultiHospitals returns Nothing, this line throws. The Catch logs the error and
@@ -247,20 +247,13 @@ Partial Public Class LR_ResultPrintHome
     ''' give "'A','B'". Any other CalFrm keeps the plain list "A,B".
     ''' </summary>
     Public Sub FillProcedures(Optional CalFrm As Char = "N"c)
-        Dim dtLabProcedures As New DataTable
+        Dim dtLabProcedures As DataTable
         Dim SingleSelect As String = ""
         Dim TrackPGCodes As String
         Dim ObjBLLLabResult As LabResultBLL
         Dim ResourceCount As Integer = 0
         Dim ActiveItem As String = ""
         Dim LiChk As String = ""
-        SingleSelect = ""
-        ActiveItem = ""
-        LiChk = ""
-        SingleSelect = ""
-        ActiveItem = ""
-        LiChk = ""
-        dtLabProcedures.Clear()
         TrackPGCodes = ""
         ObjBLLLabResult = New LabResultBLL
         dtLabProcedures = ObjBLLLabResult.GetProcedureGroups("LR", Session("UserCode"))
@@ -303,8 +296,6 @@ Partial Public Class LR_ResultPrintHome
             Session("PgCode") = TrackPGCodes.Trim.TrimEnd(","c)
         Else
             divNurseStationSel.InnerHtml = ""
-            ' This local instance hides the _genFn field inside this branch.
-            Dim _genFn As New GenFunction
             _genFn.RunScript(Me, "$('#divNurseStationSel').hide();", True)
         End If
         If CalFrm = "N" Then

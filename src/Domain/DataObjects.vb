@@ -35,7 +35,4 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Property ListItems As List(Of ResultDelivery)
     End Class
 
-    Public Class RadiologyParameterDTO
-    End Class
-
 End Namespace
