@@ -45,7 +45,7 @@ Partial Public Class LR_ResultPrintHome
     Protected Sub btnSaveResultDelivery_ServerClick(sender As Object, e As EventArgs) Handles btnSaveResultDelivery.ServerClick
         Try
             Dim Status As Boolean
-            Dim obj As LabResultBLL
+            Dim ObjLabResult As LabResultBLL
             Dim ResultDeliveryList As List(Of ResultDelivery)
             Dim Item As ResultDelivery
             Dim Row As DataRow
@@ -53,10 +53,10 @@ Partial Public Class LR_ResultPrintHome
             Dim chk As UI.HtmlControls.HtmlInputCheckBox
             Dim hidstat As UI.HtmlControls.HtmlInputHidden
             Dim dv As DataView
-            Dim Table As Table
+            Dim tblItem As Table
             Dim TotNoOfTests As Double
             Dim ResultDt As DataTable
-            Dim Itm As ReadyToDeliverResults
+            Dim ReadyResults As ReadyToDeliverResults
             Dim uniquedata As DataTable
             Dim Result As Object
             ' The dialog script is registered before validation, so it is also sent when the
@@ -79,12 +79,12 @@ Partial Public Class LR_ResultPrintHome
             ResultDt.Columns.Add("PGCODE")
             ResultDt.Columns.Add("SMC_SLNO")
 
-            obj = New LabResultBLL
+            ObjLabResult = New LabResultBLL
             ResultDeliveryList = New List(Of ResultDelivery)
-            Itm = New ReadyToDeliverResults
+            ReadyResults = New ReadyToDeliverResults
             Status = False
 
-            Table = DirectCast(plhtests.FindControl("tblItem"), Table)
+            tblItem = DirectCast(plhtests.FindControl("tblItem"), Table)
             Dt = ViewState("HeaderTable")
             If IsNothing(Dt) = True Then
                 _genFn.RunScript(Me, "ShowError('Warning','No data selected for print ');", True)
@@ -97,9 +97,9 @@ Partial Public Class LR_ResultPrintHome
             ' "chkTest_2_0". Keep this order in step with the IDs the table is built with.
             For cnt As Integer = 0 To Dt.Rows.Count - 1
                 For i As Integer = 1 To TotNoOfTests
-                    chk = DirectCast(Table.FindControl("chkTest_" & i & "_" & cnt), UI.HtmlControls.HtmlInputCheckBox)
+                    chk = DirectCast(tblItem.FindControl("chkTest_" & i & "_" & cnt), UI.HtmlControls.HtmlInputCheckBox)
 
-                    hidstat = DirectCast(Table.FindControl("hidresstat_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden)
+                    hidstat = DirectCast(tblItem.FindControl("hidresstat_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden)
                     ' A slot without both a checkbox and a status field is skipped, so gaps in the
                     ' grid are allowed.
                     If Not IsNothing(chk) And Not IsNothing(hidstat) Then
@@ -107,11 +107,11 @@ Partial Public Class LR_ResultPrintHome
                         ' ticked.
                         If chk.Checked AndAlso hidstat.Value <> "N" Then
                             Item = New ResultDelivery
-                            Item.BMCSlno = DirectCast(Table.FindControl("hidbmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Item.BMCcnt = DirectCast(Table.FindControl("hidbmccnt_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Item.PGcode = DirectCast(Table.FindControl("hidpgcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Item.PDcodeSub = DirectCast(Table.FindControl("hidpdsubcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Item.PDcode = DirectCast(Table.FindControl("hidpdcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Item.BMCSlno = DirectCast(tblItem.FindControl("hidbmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Item.BMCcnt = DirectCast(tblItem.FindControl("hidbmccnt_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Item.PGcode = DirectCast(tblItem.FindControl("hidpgcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Item.PDcodeSub = DirectCast(tblItem.FindControl("hidpdsubcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Item.PDcode = DirectCast(tblItem.FindControl("hidpdcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
                             Item.DeliveredBy = Session("UserCode")
                             Item.DeliveredTo = txtDeliveredTo.Value.Trim
                             ' Date.Now is read once per item, so items saved together can carry
@@ -121,24 +121,24 @@ Partial Public Class LR_ResultPrintHome
                             Item.TSCtype = "LAB"
                             ResultDeliveryList.Add(Item)
                             Row = ResultDt.NewRow
-                            Row("BmcSlno") = DirectCast(Table.FindControl("hidbmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Row("BmcCnt") = DirectCast(Table.FindControl("hidbmccnt_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Row("BmNo") = DirectCast(Table.FindControl("hidbmno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Row("PdCode") = DirectCast(Table.FindControl("hidpdcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Row("PdSubCode") = DirectCast(Table.FindControl("hidpdsubcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Row("REPTYPE") = DirectCast(Table.FindControl("hidreptype_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Row("PGCODE") = DirectCast(Table.FindControl("hidpgcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Row("SMC_SLNO") = DirectCast(Table.FindControl("hidSmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Row("BmcSlno") = DirectCast(tblItem.FindControl("hidbmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Row("BmcCnt") = DirectCast(tblItem.FindControl("hidbmccnt_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Row("BmNo") = DirectCast(tblItem.FindControl("hidbmno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Row("PdCode") = DirectCast(tblItem.FindControl("hidpdcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Row("PdSubCode") = DirectCast(tblItem.FindControl("hidpdsubcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Row("REPTYPE") = DirectCast(tblItem.FindControl("hidreptype_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Row("PGCODE") = DirectCast(tblItem.FindControl("hidpgcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Row("SMC_SLNO") = DirectCast(tblItem.FindControl("hidSmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
 
                             ResultDt.Rows.Add(Row)
                         End If
                     End If
                 Next
             Next
-            Itm.ListItems = ResultDeliveryList
+            ReadyResults.ListItems = ResultDeliveryList
             ' Delivery is recorded first. Print status is only changed, and printing only starts,
             ' when this returns True.
-            Status = obj.UpdateResultDeliveryStatus(Itm, "Y"c, "N"c)
+            Status = ObjLabResult.UpdateResultDeliveryStatus(ReadyResults, "Y"c, "N"c)
             If Status Then
                 ' The session print data is replaced even when nothing was ticked. With no rows,
                 ' the dialog stays open and nothing prints.
@@ -187,14 +187,14 @@ Partial Public Class LR_ResultPrintHome
 
             End If
             Dim Hocode As String = System.Web.HttpContext.Current.Session("HoCode")
-            Dim datas As DataTable
-            datas = New LabResultBLL().GetRoomsforlabResult(Hocode)
-            If datas.Rows.Count <= 0 Then
+            Dim dtRooms As DataTable
+            dtRooms = New LabResultBLL().GetRoomsforlabResult(Hocode)
+            If dtRooms.Rows.Count <= 0 Then
                 Return "NO"
             End If
 
             ' Only the first room returned is used.
-            Dim TRN_SLNO As Object = datas.Rows(0)("TRN_SLNO")
+            Dim TRN_SLNO As Object = dtRooms.Rows(0)("TRN_SLNO")
             Dim Savestatus As Boolean = New LabResultBLL().TV_SavePatient(Ptid, Billslno, TRN_SLNO)
             If Savestatus Then
                 Return "S"
@@ -215,11 +215,11 @@ Partial Public Class LR_ResultPrintHome
             Dim Url As String
             Dim Mode As String
             Dim PrntDt As DataTable
-            Dim Table As Table
+            Dim tblItem As Table
             Dim TotNoOfTests As Double
             Dim chk As UI.HtmlControls.HtmlInputCheckBox
             Dim hidstat As UI.HtmlControls.HtmlInputHidden
-            Table = DirectCast(plhtests.FindControl("tblItem"), Table)
+            tblItem = DirectCast(plhtests.FindControl("tblItem"), Table)
 
             PrntDt = New DataTable
             PrntDt.Columns.Add("BmcSlno")
@@ -244,22 +244,22 @@ Partial Public Class LR_ResultPrintHome
             For cnt As Integer = 0 To HeaderDt.Rows.Count - 1
                 For i As Integer = 1 To TotNoOfTests
 
-                    chk = DirectCast(Table.FindControl("chkTest_" & i & "_" & cnt), UI.HtmlControls.HtmlInputCheckBox)
+                    chk = DirectCast(tblItem.FindControl("chkTest_" & i & "_" & cnt), UI.HtmlControls.HtmlInputCheckBox)
 
-                    hidstat = DirectCast(Table.FindControl("hidresstat_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden)
+                    hidstat = DirectCast(tblItem.FindControl("hidresstat_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden)
 
                     If Not IsNothing(chk) And Not IsNothing(hidstat) Then
                         If chk.Checked And hidstat.Value <> "N" Then
                             Drow = PrntDt.NewRow
-                            Drow("BmcSlno") = DirectCast(Table.FindControl("hidbmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Drow("BmcCnt") = DirectCast(Table.FindControl("hidbmccnt_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Drow("BmNo") = DirectCast(Table.FindControl("hidbmno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Drow("PdCode") = DirectCast(Table.FindControl("hidpdcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Drow("PdSubCode") = DirectCast(Table.FindControl("hidpdsubcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Drow("REPTYPE") = DirectCast(Table.FindControl("hidreptype_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Drow("PGCODE") = DirectCast(Table.FindControl("hidpgcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Drow("PTNO") = DirectCast(Table.FindControl("hidptno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
-                            Drow("SMC_SLNO") = DirectCast(Table.FindControl("hidSmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Drow("BmcSlno") = DirectCast(tblItem.FindControl("hidbmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Drow("BmcCnt") = DirectCast(tblItem.FindControl("hidbmccnt_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Drow("BmNo") = DirectCast(tblItem.FindControl("hidbmno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Drow("PdCode") = DirectCast(tblItem.FindControl("hidpdcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Drow("PdSubCode") = DirectCast(tblItem.FindControl("hidpdsubcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Drow("REPTYPE") = DirectCast(tblItem.FindControl("hidreptype_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Drow("PGCODE") = DirectCast(tblItem.FindControl("hidpgcode_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Drow("PTNO") = DirectCast(tblItem.FindControl("hidptno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
+                            Drow("SMC_SLNO") = DirectCast(tblItem.FindControl("hidSmcslno_" & i & "_" & cnt), UI.HtmlControls.HtmlInputHidden).Value
                             PrntDt.Rows.Add(Drow)
                         End If
                     End If

@@ -80,7 +80,7 @@ Partial Class LR_ResultPrintHome
         TRH.Controls.Add(TD)
 
         tbl.Controls.Add(TRH)
-        Dim AllowPrint As Boolean = False
+        Dim AllowProvisionalPrint As Boolean = False
         Dim AllowVwHide As Boolean = False
         Dim ProvisionalCount As Integer = 0
         Dim ResultHideCount As Integer = 0
@@ -91,18 +91,18 @@ Partial Class LR_ResultPrintHome
         If Not IsNothing(dtUserMenuData) Then
             If dtUserMenuData.Rows.Count > 0 Then
                 Dim drFilter() As DataRow = dtUserMenuData.Select("[CMENU_UNIQUEID]='ALLOW_PROVI_RESULT_PRNT'")
-                If drFilter.Count > 0 Then AllowPrint = True
+                If drFilter.Count > 0 Then AllowProvisionalPrint = True
                 Dim drFilter1() As DataRow = dtUserMenuData.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_HIDDEN_RESU'")
                 If drFilter1.Count > 0 Then AllowVwHide = True
             End If
         End If
-        Dim IsuplOutside As Boolean = False
+        Dim IsOutsideEntry As Boolean = False
         ' Only "Y" counts as outside-entry mode.
-        If hidOutsideEntry.Value = "Y" Then IsuplOutside = True
+        If hidOutsideEntry.Value = "Y" Then IsOutsideEntry = True
         ' This list is declared outside the header loop. A group-test row for a given
         ' TSC_MAIN_PDCODESUB is therefore drawn only the first time that code appears anywhere in
         ' the table, and later bills or samples with the same code get no second group row.
-        Dim al As New ArrayList
+        Dim DrawnGroupTests As New ArrayList
         Dim catOutside As String = ""
         ' Category "E" supplies the folder name (PHY_DESC) used in outside-report paths, and the
         ' serial (PHY_SLNO) passed when looking up attached files. With no row, both stay empty.
@@ -136,7 +136,7 @@ Partial Class LR_ResultPrintHome
                 ' Running serial across all bills and samples, starting at 1. It is the Sl# text
                 ' and the first ID suffix of every per-row control. It only advances for rows
                 ' actually drawn, so skipped provisional rows take no number.
-                Dim billincrement As Integer = 1
+                Dim slno As Integer = 1
                 If Not IsNothing(dtHeaderTable) Then
                     ' Starts checked. Any row below that is printed, not entered, unverified,
                     ' hidden without the view right, or print-blocked clears or disables it.
@@ -215,19 +215,19 @@ Partial Class LR_ResultPrintHome
                         End If
                         TR.Controls.Add(TC)
                         tbl.Controls.Add(TR)
-                        Dim strStatusCheckAll As String = ""
+                        Dim PrintStatuses As String = ""
                         ' Builds the print status list as quoted values. Pending gives 'N', All
                         ' gives 'N','Y','B', and any other value gives 'Y'. The B rows are the
                         ' print-blocked ones drawn with an icon below.
                         If hidPrint.Value = "Pending" Then
-                            strStatusCheckAll = "'N'"
+                            PrintStatuses = "'N'"
                         ElseIf hidPrint.Value = "All" Then
-                            strStatusCheckAll = "'N','Y','B'"
+                            PrintStatuses = "'N','Y','B'"
                         Else
-                            strStatusCheckAll = "'Y'"
+                            PrintStatuses = "'Y'"
                         End If
                         Dim dt As DataTable
-                        dt = New LabResultBLL().GetTestForPrint(dtHeaderTable.Rows(h)("BMC_SLNO").ToString(), strStatusCheckAll)
+                        dt = New LabResultBLL().GetTestForPrint(dtHeaderTable.Rows(h)("BMC_SLNO").ToString(), PrintStatuses)
                         ' Keeps tests whose own outlet or from-outlet is the session lab.
                         ' Session("LbCode") must be set, since ToString is called on it.
                         Dim sampFilter As String = "( [LABOUTLET]='" & Session("LbCode").ToString.Trim() & "' OR [tsc_frlaboutlet] ='" & Session("LbCode").ToString.Trim() & "' ) AND "
@@ -287,10 +287,10 @@ Partial Class LR_ResultPrintHome
                             End If
                             ' Reset per sample, so each profile group gets one header row within
                             ' every sample that has it.
-                            Dim al1 As New ArrayList
-                            Dim al2 As New ArrayList
+                            Dim DrawnProfileGroups As New ArrayList
+                            Dim DrawnProfileBills As New ArrayList
                             For Each drRow As DataRow In dt.Select(sampFilter, "[PGN_ORDER] ASC,[PGC_DESC] ASC, [TGN_NO] ASC,[PDN_ORDER] ASC,[PD_CODE] ASC,[SMC_SLNO] Asc")
-                                If Not al1.Contains(drRow.Item("PG_CODE")) Then
+                                If Not DrawnProfileGroups.Contains(drRow.Item("PG_CODE")) Then
                                     Dim trProGrp As New TableRow
                                     trProGrp.Style.Add("background-color", "#c1c1c0")
 
@@ -305,7 +305,7 @@ Partial Class LR_ResultPrintHome
                                     tcChkProGrp.Style.Add("width", "4%")
                                     Dim ProGrpchkTest As HtmlInputCheckBox
                                     ProGrpchkTest = New HtmlInputCheckBox
-                                    ProGrpchkTest.ID = "chkAllProctest_" & h.ToString() & "_" & al1.Count.ToString()
+                                    ProGrpchkTest.ID = "chkAllProctest_" & h.ToString() & "_" & DrawnProfileGroups.Count.ToString()
                                     ProGrpchkTest.Checked = True
                                     ProGrpchkTest.Attributes.Add("data-code", drRow.Item("PG_CODE"))
                                     ProGrpchkTest.Attributes.Add("data-bmcslno", drRow.Item("BMC_SLNO"))
@@ -316,13 +316,13 @@ Partial Class LR_ResultPrintHome
                                     trProGrp.Controls.Add(tcProGrp)
 
                                     tbl.Controls.Add(trProGrp)
-                                    al1.Add(drRow.Item("PG_CODE"))
-                                    al2.Add(drRow.Item("BMC_SLNO"))
+                                    DrawnProfileGroups.Add(drRow.Item("PG_CODE"))
+                                    DrawnProfileBills.Add(drRow.Item("BMC_SLNO"))
                                 End If
                                 ' A row whose PD_CODE differs from its main code belongs to a
                                 ' group test, and the group row is drawn before its first member.
                                 If drRow.Item("PD_CODE") <> drRow.Item("TSC_MAIN_PDCODESUB") Then
-                                    If Not al.Contains(drRow.Item("TSC_MAIN_PDCODESUB")) Then
+                                    If Not DrawnGroupTests.Contains(drRow.Item("TSC_MAIN_PDCODESUB")) Then
                                         Dim trGroupTest As New TableRow
                                         trGroupTest.Style.Add("background-color", "#c1c1c038")
                                         Dim tcGroupTest As New TableCell
@@ -337,7 +337,7 @@ Partial Class LR_ResultPrintHome
 
                                         Dim GrpchkTest As HtmlInputCheckBox
                                         GrpchkTest = New HtmlInputCheckBox
-                                        GrpchkTest.ID = "chkAllGrptest_" & h.ToString() & "_" & al.Count.ToString()
+                                        GrpchkTest.ID = "chkAllGrptest_" & h.ToString() & "_" & DrawnGroupTests.Count.ToString()
                                         GrpchkTest.Checked = True
                                         GrpchkTest.Attributes.Add("data-code", drRow.Item("TSC_MAIN_PDCODESUB"))
                                         GrpchkTest.Attributes.Add("data-pgcode", drRow.Item("PG_CODE"))
@@ -348,9 +348,9 @@ Partial Class LR_ResultPrintHome
                                         trGroupTest.Controls.Add(tcGroupTest)
                                         tbl.Controls.Add(trGroupTest)
 
-                                        al.Add(drRow.Item("TSC_MAIN_PDCODESUB"))
+                                        DrawnGroupTests.Add(drRow.Item("TSC_MAIN_PDCODESUB"))
                                     Else
-                                        al.Add(drRow.Item("TSC_MAIN_PDCODESUB"))
+                                        DrawnGroupTests.Add(drRow.Item("TSC_MAIN_PDCODESUB"))
                                     End If
 
                                 Else
@@ -373,7 +373,7 @@ Partial Class LR_ResultPrintHome
                                 ' are left out entirely and only counted. Any profile or group row
                                 ' for them has already been drawn at this point.
                                 If (drRow.Item("TSC_CHECKED") = "P") Then
-                                    If AllowPrint Then
+                                    If AllowProvisionalPrint Then
 
                                     Else
                                         ProvisionalCount = ProvisionalCount + 1
@@ -411,7 +411,7 @@ Partial Class LR_ResultPrintHome
                                 ' 1), is chkTest_3_1. The group checkboxes put the header index first
                                 ' and their group's count second, and the hidden inputs below use
                                 ' the same suffix as this one.
-                                chkTest.ID = "chkTest_" & billincrement & "_" & h
+                                chkTest.ID = "chkTest_" & slno & "_" & h
                                 chkTest.Attributes.Add("data-subcode", drRow.Item("TSC_MAIN_PDCODESUB"))
                                 chkTest.Attributes.Add("data-pgcode", drRow.Item("PG_CODE"))
                                 chkTest.Attributes.Add("data-bmcslno", drRow.Item("BMC_SLNO"))
@@ -441,7 +441,7 @@ Partial Class LR_ResultPrintHome
                                     chkTest.Disabled = True
                                     chkTest.Checked = False
                                     chkAllTest.Checked = False
-                                ElseIf drRow.Item("TSC_TESTOUTSIDE") = "Y" And drRow.Item("BDC_DOCATTACHED") = "Y" And IsuplOutside = False Then
+                                ElseIf drRow.Item("TSC_TESTOUTSIDE") = "Y" And drRow.Item("BDC_DOCATTACHED") = "Y" And IsOutsideEntry = False Then
                                     chkTest.Checked = False
                                     chkTest.Disabled = True
                                 Else
@@ -450,50 +450,50 @@ Partial Class LR_ResultPrintHome
 
 
                                 Dim hidpdsubcode As New HtmlInputHidden
-                                hidpdsubcode.ID = "hidpdsubcode_" & billincrement & "_" & h
+                                hidpdsubcode.ID = "hidpdsubcode_" & slno & "_" & h
                                 hidpdsubcode.Value = drRow.Item("TSC_PDCODESUB").ToString()
                                 tcChkTest.Controls.Add(hidpdsubcode)
 
                                 Dim dthidpdcode As New HtmlInputHidden
-                                dthidpdcode.ID = "hidpdcode_" & billincrement & "_" & h
+                                dthidpdcode.ID = "hidpdcode_" & slno & "_" & h
                                 dthidpdcode.Value = drRow.Item("PD_CODE").ToString()
                                 tcChkTest.Controls.Add(dthidpdcode)
 
                                 Dim hidbmcslno As New HtmlInputHidden
-                                hidbmcslno.ID = "hidbmcslno_" & billincrement & "_" & h
+                                hidbmcslno.ID = "hidbmcslno_" & slno & "_" & h
                                 hidbmcslno.Value = drRow.Item("BMC_SLNO").ToString()
                                 tcChkTest.Controls.Add(hidbmcslno)
 
                                 Dim hidbmno As New HtmlInputHidden
-                                hidbmno.ID = "hidbmno_" & billincrement & "_" & h
+                                hidbmno.ID = "hidbmno_" & slno & "_" & h
                                 hidbmno.Value = drRow.Item("BM_NO").ToString()
                                 tcChkTest.Controls.Add(hidbmno)
 
                                 Dim hidbmccnt As New HtmlInputHidden
-                                hidbmccnt.ID = "hidbmccnt_" & billincrement & "_" & h
+                                hidbmccnt.ID = "hidbmccnt_" & slno & "_" & h
                                 hidbmccnt.Value = drRow.Item("BMC_CNT").ToString()
                                 tcChkTest.Controls.Add(hidbmccnt)
 
 
                                 Dim hidreptype As New HtmlInputHidden
-                                hidreptype.ID = "hidreptype_" & billincrement & "_" & h
+                                hidreptype.ID = "hidreptype_" & slno & "_" & h
                                 hidreptype.Value = drRow.Item("PDC_REPTYPE").ToString()
                                 tcChkTest.Controls.Add(hidreptype)
                                 Dim hidpgcode As New HtmlInputHidden
-                                hidpgcode.ID = "hidpgcode_" & billincrement & "_" & h
+                                hidpgcode.ID = "hidpgcode_" & slno & "_" & h
                                 hidpgcode.Value = drRow.Item("PG_CODE").ToString()
                                 tcChkTest.Controls.Add(hidpgcode)
                                 Dim hidresstat As New HtmlInputHidden
-                                hidresstat.ID = "hidresstat_" & billincrement & "_" & h
+                                hidresstat.ID = "hidresstat_" & slno & "_" & h
                                 hidresstat.Value = drRow.Item("TSC_CHECKED").ToString()
                                 tcChkTest.Controls.Add(hidresstat)
 
                                 Dim hidptno As New HtmlInputHidden
-                                hidptno.ID = "hidptno_" & billincrement & "_" & h
+                                hidptno.ID = "hidptno_" & slno & "_" & h
                                 hidptno.Value = drRow.Item("PT_NO").ToString()
                                 tcChkTest.Controls.Add(hidptno)
                                 Dim hidSmcslno As New HtmlInputHidden
-                                hidSmcslno.ID = "hidSmcslno_" & billincrement & "_" & h
+                                hidSmcslno.ID = "hidSmcslno_" & slno & "_" & h
                                 hidSmcslno.Value = drRow.Item("SMC_SLNO").ToString()
                                 tcChkTest.Controls.Add(hidSmcslno)
                                 ' Blocked rows get an icon instead of the checkbox, so they can
@@ -529,7 +529,7 @@ Partial Class LR_ResultPrintHome
 
                                 Dim tcCount As New TableCell
                                 tcCount.Style.Add("width", "4%")
-                                tcCount.Text = billincrement.ToString()
+                                tcCount.Text = slno.ToString()
                                 trTest.Controls.Add(tcCount)
 
 
@@ -661,7 +661,7 @@ Partial Class LR_ResultPrintHome
                                 tcInterpretation.Attributes.Add("class", "InterStyle")
                                 Dim chkInterpretation As HtmlInputCheckBox
                                 chkInterpretation = New HtmlInputCheckBox
-                                chkInterpretation.ID = "chkShowInpterpretationInprint_" & billincrement & "_" & h
+                                chkInterpretation.ID = "chkShowInpterpretationInprint_" & slno & "_" & h
                                 chkInterpretation.Attributes.Add("class", "chkInterpretation")
 
                                 ' Each row's interpretation box starts in the same state as
@@ -681,7 +681,7 @@ Partial Class LR_ResultPrintHome
                                 trTest.Controls.Add(tcInterpretation)
 
                                 tbl.Controls.Add(trTest)
-                                billincrement = billincrement + 1
+                                slno = slno + 1
                             Next
                         End If
 
@@ -689,7 +689,7 @@ Partial Class LR_ResultPrintHome
 
                     ' This is one more than the last serial drawn: three test rows leave 4 here,
                     ' and none leaves 1. It is only set when DtData had rows.
-                    ViewState("TotalCount") = billincrement
+                    ViewState("TotalCount") = slno
                 End If
             Else
                 ' Only the header row is drawn, and nothing is preselected.

@@ -12,11 +12,11 @@ Partial Public Class LR_ResultPrintHome
     ''' </summary>
     Private Sub DrawTest(DtData As DataTable)
         Dim chkAllTest As HtmlInputCheckBox
-        Dim ColCount As Integer = 0
-        Dim RowCount As Integer = 0
-        Dim ProvisionalResult, EmpResult As Boolean
-        EmpResult = False
-        ProvisionalResult = False
+        Dim ProvisionalCount As Integer = 0
+        Dim ResultHideCount As Integer = 0
+        Dim AllowProvisionalPrint, AllowVwHide As Boolean
+        AllowVwHide = False
+        AllowProvisionalPrint = False
         Dim RowHeader As TableRow
         Dim TblTest As New Table
         ' Clearing first keeps a redraw from stacking a second table.
@@ -81,12 +81,12 @@ Partial Public Class LR_ResultPrintHome
                 IsHasAccess = dtMenuData.Select("[CMENU_UNIQUEID]='ALLOW_PROVI_RESULT_PRNT'").Count()
 
                 If IsHasAccess > 0 Then
-                    ProvisionalResult = True
+                    AllowProvisionalPrint = True
                 End If
 
                 IsHasHiddenAccess = dtMenuData.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_HIDDEN_RESU'").Count()
                 If IsHasHiddenAccess > 0 Then
-                    EmpResult = True
+                    AllowVwHide = True
                 End If
 
             End If
@@ -94,21 +94,21 @@ Partial Public Class LR_ResultPrintHome
 
         If Not IsNothing(DtData) Then
             If DtData.Rows.Count > 0 Then
-                Dim dtDist_xBill As DataTable
+                Dim dtHeaderTable As DataTable
                 Dim dv As DataView
                 dv = New DataView(DtData)
                 ' One distinct row per bill, patient and BMC_SLNO combination gives one header row
                 ' per bill. DtData has rows here, so this is never empty before CopyToDataTable.
-                dtDist_xBill = dv.ToTable(True, "BM_NO", "PT_NO", "PTC_NAME", "BMC_SLNO")
-                dtDist_xBill = dtDist_xBill.Select("", "BM_NO ASC").CopyToDataTable()
+                dtHeaderTable = dv.ToTable(True, "BM_NO", "PT_NO", "PTC_NAME", "BMC_SLNO")
+                dtHeaderTable = dtHeaderTable.Select("", "BM_NO ASC").CopyToDataTable()
                 ' The sorted bill list is kept in ViewState for use on postback.
-                Me.ViewState("HeaderTable") = dtDist_xBill
+                Me.ViewState("HeaderTable") = dtHeaderTable
                 Dim slno As Integer = 1
-                If Not IsNothing(dtDist_xBill) Then
+                If Not IsNothing(dtHeaderTable) Then
                     ' Select-all starts ticked when there are bills. Blocked rows may clear it
                     ' later in the loop.
                     chkAllTest.Checked = True
-                    For header As Integer = 0 To dtDist_xBill.Rows.Count - 1
+                    For header As Integer = 0 To dtHeaderTable.Rows.Count - 1
                         Dim row As New TableRow()
                         Dim cell As New TableCell
                         cell.ColumnSpan = 5
@@ -119,51 +119,51 @@ Partial Public Class LR_ResultPrintHome
                         cell.Attributes.Add("class", "EnableSelection")
                         ' Cell.Text is rendered as raw HTML, so data values are encoded and only
                         ' the labels carry markup.
-                        cell.Text = "<b>Bill#  </b>" & Server.HtmlEncode(dtDist_xBill.Rows(header)("BM_NO").ToString) & " " & "<b>Patient  </b>" & Server.HtmlEncode(dtDist_xBill.Rows(header)("PT_NO").ToString) & " - " & Server.HtmlEncode(dtDist_xBill.Rows(header)("PTC_NAME").ToString)
+                        cell.Text = "<b>Bill#  </b>" & Server.HtmlEncode(dtHeaderTable.Rows(header)("BM_NO").ToString) & " " & "<b>Patient  </b>" & Server.HtmlEncode(dtHeaderTable.Rows(header)("PT_NO").ToString) & " - " & Server.HtmlEncode(dtHeaderTable.Rows(header)("PTC_NAME").ToString)
                         row.Controls.Add(cell)
 
                         TblTest.Controls.Add(row)
-                        Dim DtxBill_Test As DataTable
-                        Dim ResultStatus As String
+                        Dim dtBillTests As DataTable
+                        Dim PrintStatuses As String
                         ' hidPrint picks which TSC_PRINTED states are fetched: "Pending" gives N,
                         ' "All" gives N, Y and B, and anything else, including empty, gives Y
                         ' only. The value is passed as a quoted, comma-separated list.
                         If hidPrint.Value = "Pending" Then
-                            ResultStatus = "'N'"
+                            PrintStatuses = "'N'"
                         ElseIf hidPrint.Value = "All" Then
-                            ResultStatus = "'N','Y','B'"
+                            PrintStatuses = "'N','Y','B'"
                         Else
-                            ResultStatus = "'Y'"
+                            PrintStatuses = "'Y'"
                         End If
 
-                        DtxBill_Test = New LabResultBLL().GetTestForPrint(dtDist_xBill.Rows(header)("BMC_SLNO").ToString, ResultStatus)
+                        dtBillTests = New LabResultBLL().GetTestForPrint(dtHeaderTable.Rows(header)("BMC_SLNO").ToString, PrintStatuses)
 
-                        If Not IsNothing(DtxBill_Test) Then
+                        If Not IsNothing(dtBillTests) Then
 
-                            For Each rowTest As DataRow In DtxBill_Test.Rows
+                            For Each rowTest As DataRow In dtBillTests.Rows
                                 ' Tests with status 'P' are dropped entirely when the user lacks
                                 ' the provisional-print right. They take no serial number, so
                                 ' numbering stays continuous across the rows that are drawn.
-                                If rowTest("TSC_CHECKED") = "P" AndAlso ProvisionalResult = False Then
-                                    ColCount = ColCount + 1
+                                If rowTest("TSC_CHECKED") = "P" AndAlso AllowProvisionalPrint = False Then
+                                    ProvisionalCount = ProvisionalCount + 1
                                     Continue For
-                                ElseIf rowTest("TSC_RESULTHIDE") = "Y" AndAlso EmpResult = False Then
-                                    RowCount = RowCount + 1
+                                ElseIf rowTest("TSC_RESULTHIDE") = "Y" AndAlso AllowVwHide = False Then
+                                    ResultHideCount = ResultHideCount + 1
                                 End If
-                                Dim row1 As New TableRow()
+                                Dim testRow As New TableRow()
                                 ' Already-printed tests are shaded blue.
                                 If rowTest("TSC_PRINTED") = "Y" Then
-                                    row1.Attributes.Add("style", "background:rgb(169, 226, 255)")
+                                    testRow.Attributes.Add("style", "background:rgb(169, 226, 255)")
                                 End If
 
-                                Dim lblCell As New TableCell
-                                lblCell.Style.Add("width", "4%")
-                                lblCell.Text = slno.ToString()
-                                row1.Controls.Add(lblCell)
+                                Dim SlNoCell As New TableCell
+                                SlNoCell.Style.Add("width", "4%")
+                                SlNoCell.Text = slno.ToString()
+                                testRow.Controls.Add(SlNoCell)
 
-                                Dim lblTestCell As New TableCell
-                                lblTestCell.Style.Add("width", "32%")
-                                lblTestCell.Attributes.Add("valign", "top")
+                                Dim TestCell As New TableCell
+                                TestCell.Style.Add("width", "32%")
+                                TestCell.Attributes.Add("valign", "top")
                                 Dim lblTest As New Label
                                 Dim TestName As String = rowTest("ResultTest").ToString()
                                 ' The length check is done on the trimmed name. For example, a
@@ -177,18 +177,18 @@ Partial Public Class LR_ResultPrintHome
                                 lblTest.Attributes.Add("title", rowTest("ResultTest").ToString())
                                 ' The hide icon appears only to users who cannot view hidden
                                 ' results.
-                                If rowTest("TSC_RESULTHIDE") = "Y" AndAlso EmpResult = False Then
+                                If rowTest("TSC_RESULTHIDE") = "Y" AndAlso AllowVwHide = False Then
                                     Dim Img As New HtmlImage()
                                     Img.Src = "../LabResult/Img/HideResult.png"
                                     Img.Align = "Right"
-                                    lblTestCell.Controls.Add(Img)
+                                    TestCell.Controls.Add(Img)
                                 End If
-                                lblTestCell.Controls.Add(lblTest)
+                                TestCell.Controls.Add(lblTest)
 
-                                row1.Controls.Add(lblTestCell)
+                                testRow.Controls.Add(TestCell)
 
-                                Dim lblResult As New TableCell
-                                lblResult.Style.Add("width", "30%")
+                                Dim ResultCell As New TableCell
+                                ResultCell.Style.Add("width", "30%")
                                 ' Verified results are always shown. Unverified ones are shown
                                 ' only to SYSADMIN or to users with the unverified-view right;
                                 ' otherwise the cell is blank. Provisional rows reach this branch
@@ -197,9 +197,9 @@ Partial Public Class LR_ResultPrintHome
                                     ' A TSC_RESULT of exactly one space means no text result, so
                                     ' TSN_RESULT is shown instead.
                                     If rowTest("TSC_RESULT").ToString = " " Then
-                                        lblResult.Text = Server.HtmlEncode(rowTest("TSN_RESULT").ToString)
+                                        ResultCell.Text = Server.HtmlEncode(rowTest("TSN_RESULT").ToString)
                                     Else
-                                        lblResult.Text = Server.HtmlEncode(rowTest("TSC_RESULT").ToString)
+                                        ResultCell.Text = Server.HtmlEncode(rowTest("TSC_RESULT").ToString)
                                     End If
                                 Else
                                     ' The SYSADMIN user name sees unverified results without
@@ -208,40 +208,40 @@ Partial Public Class LR_ResultPrintHome
                                         Dim HasVerifyRights As Integer = If(IsNothing(dtMenuData), 0, dtMenuData.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_UNVERIFIED_RESULT_IN_PRINT_HOME'").Count())
                                         If HasVerifyRights > 0 Then
                                             If rowTest("TSC_RESULT").ToString = " " Then
-                                                lblResult.Text = Server.HtmlEncode(rowTest("TSN_RESULT").ToString)
+                                                ResultCell.Text = Server.HtmlEncode(rowTest("TSN_RESULT").ToString)
                                             Else
-                                                lblResult.Text = Server.HtmlEncode(rowTest("TSC_RESULT").ToString)
+                                                ResultCell.Text = Server.HtmlEncode(rowTest("TSC_RESULT").ToString)
                                             End If
                                         Else
-                                            lblResult.Text = ""
+                                            ResultCell.Text = ""
                                         End If
                                     Else
                                         If rowTest("TSC_RESULT").ToString = " " Then
-                                            lblResult.Text = Server.HtmlEncode(rowTest("TSN_RESULT").ToString)
+                                            ResultCell.Text = Server.HtmlEncode(rowTest("TSN_RESULT").ToString)
                                         Else
-                                            lblResult.Text = Server.HtmlEncode(rowTest("TSC_RESULT").ToString)
+                                            ResultCell.Text = Server.HtmlEncode(rowTest("TSC_RESULT").ToString)
                                         End If
                                     End If
                                 End If
 
 
-                                row1.Controls.Add(lblResult)
+                                testRow.Controls.Add(ResultCell)
 
-                                Dim lblResultStatus As New TableCell
-                                lblResultStatus.Style.Add("width", "30%")
-                                Dim str As String = ""
-                                Dim ste As String = rowTest("TSC_CHECKED").ToString
+                                Dim VerifiedCell As New TableCell
+                                VerifiedCell.Style.Add("width", "30%")
+                                Dim VerifiedText As String = ""
+                                Dim CheckedStatus As String = rowTest("TSC_CHECKED").ToString
                                 ' Any status other than Y, N or P leaves the Verified cell blank.
-                                Select Case ste
+                                Select Case CheckedStatus
                                     Case "Y"
-                                        str = "Yes"
+                                        VerifiedText = "Yes"
                                     Case "N"
-                                        str = "No"
+                                        VerifiedText = "No"
                                     Case "P"
-                                        str = "Provisional"
+                                        VerifiedText = "Provisional"
                                 End Select
-                                lblResultStatus.Text = str
-                                row1.Controls.Add(lblResultStatus)
+                                VerifiedCell.Text = VerifiedText
+                                testRow.Controls.Add(VerifiedCell)
 
 
                                 Dim CheckBoxCell As New TableCell
@@ -256,7 +256,7 @@ Partial Public Class LR_ResultPrintHome
                                 ' Without it, every hidden test is unticked and locked, and
                                 ' select-all is disabled.
                                 If rowTest("TSC_RESULTHIDE") = "Y" Then
-                                    If EmpResult = False Then
+                                    If AllowVwHide = False Then
                                         chkTest.Disabled = True
                                         chkTest.Checked = False
                                         chkAllTest.Disabled = True
@@ -268,10 +268,10 @@ Partial Public Class LR_ResultPrintHome
                                 Else
                                     chkTest.Checked = True
                                 End If
-                                Dim hidpdsbcode As New HtmlInputHidden()
-                                hidpdsbcode.ID = "hidpdsubcode_" & slno & "_" & header
-                                hidpdsbcode.Value = rowTest("TSC_PDCODESUB").ToString
-                                CheckBoxCell.Controls.Add(hidpdsbcode)
+                                Dim hidpdsubcode As New HtmlInputHidden()
+                                hidpdsubcode.ID = "hidpdsubcode_" & slno & "_" & header
+                                hidpdsubcode.Value = rowTest("TSC_PDCODESUB").ToString
+                                CheckBoxCell.Controls.Add(hidpdsubcode)
                                 Dim hidpdcode As New HtmlInputHidden()
                                 hidpdcode.ID = "hidpdcode_" & slno & "_" & header
                                 hidpdcode.Value = rowTest("PD_CODE").ToString
@@ -335,8 +335,8 @@ Partial Public Class LR_ResultPrintHome
                                     CheckBoxCell.Controls.Add(chkTest)
                                 End If
 
-                                row1.Controls.Add(CheckBoxCell)
-                                TblTest.Controls.Add(row1)
+                                testRow.Controls.Add(CheckBoxCell)
+                                TblTest.Controls.Add(testRow)
                                 slno = slno + 1
                             Next
 

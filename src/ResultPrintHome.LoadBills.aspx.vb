@@ -105,18 +105,18 @@ Partial Class LR_ResultPrintHome
 
             dtBills = New LabResultBLL().GetDataForResultPrint(FromDate, ToDate, Session("LbCode").ToString, Pgcode, CmbType.Value.Trim, Filterexpression, txtAptno.Value.Trim)
 
-            Dim TempcolName() As String = {"CLINIC", "MHC_DESC", "BM_NO", "BMC_SLNO", "BMD_DATE", "PT_NO", "PTC_NAME", "MOBILE", "BMC_IPOP", "PTC_PTTYPE", "TSC_URGENT", "PTC_MLC"}
+            Dim BillColumns() As String = {"CLINIC", "MHC_DESC", "BM_NO", "BMC_SLNO", "BMD_DATE", "PT_NO", "PTC_NAME", "MOBILE", "BMC_IPOP", "PTC_PTTYPE", "TSC_URGENT", "PTC_MLC"}
 
             If IsNothing(dtBills) = False Then
                 Dim dr() As DataRow = dtBills.Select(Filterexpression, Sortstring)
 
                 If dr.Count > 0 Then
                     If bRights = True Then
-                        RptDetails.DataSource = New DataView(dr.CopyToDataTable).ToTable(True, TempcolName).Select("", "BMD_DATE DESC").CopyToDataTable
+                        RptDetails.DataSource = New DataView(dr.CopyToDataTable).ToTable(True, BillColumns).Select("", "BMD_DATE DESC").CopyToDataTable
                         RptDetails.DataBind()
                     Else
                         Dim drNonVip() As DataRow = dr.CopyToDataTable.Select("[PTC_PTTYPE] NOT IN('VI','VV')")
-                        RptDetails.DataSource = If(drNonVip.Count > 0, New DataView(drNonVip.CopyToDataTable).ToTable(True, TempcolName).Select("", "BMD_DATE DESC").CopyToDataTable, New DataTable)
+                        RptDetails.DataSource = If(drNonVip.Count > 0, New DataView(drNonVip.CopyToDataTable).ToTable(True, BillColumns).Select("", "BMD_DATE DESC").CopyToDataTable, New DataTable)
                         RptDetails.DataBind()
                     End If
 
@@ -140,7 +140,7 @@ Partial Class LR_ResultPrintHome
                     VVIPCount.InnerText = VVIPCnt
                     VIPCount.InnerText = VIPCnt
 
-                    Dim TempDt As DataTable = New DataView(dr.CopyToDataTable).ToTable(True, TempcolName)
+                    Dim TempDt As DataTable = New DataView(dr.CopyToDataTable).ToTable(True, BillColumns)
                     If TempDt.Rows.Count = 1 Then
                         If _SinglePagePrint = 1 Then
                             _genFn.RunScript(Me, "$('#tblMasterItems tbody tr:first').click();", True)
@@ -207,25 +207,25 @@ Partial Class LR_ResultPrintHome
     End Sub
 
     Private Sub LoadTest(Optional ByVal BillNo As String = "")
-        Dim Type As String = ""
+        Dim StatusFilter As String = ""
         Dim nsCode As String
         Select Case hidPrint.Value
             Case "All"
-                Type = Type & " [TSC_PRINTED]IN ('N','Y','B') "
+                StatusFilter = StatusFilter & " [TSC_PRINTED]IN ('N','Y','B') "
             Case "Pending"
-                Type = Type & "  [TSC_PRINTED] IN ('N','B')  "
+                StatusFilter = StatusFilter & "  [TSC_PRINTED] IN ('N','B')  "
             Case "Printed"
-                Type = Type & "  [TSC_PRINTED]='Y' "
+                StatusFilter = StatusFilter & "  [TSC_PRINTED]='Y' "
         End Select
 
         Dim PrintOptionVal As String = hidverification.Value
         Select Case PrintOptionVal
             Case "All"
-                Type = Type & " AND [TSC_CHECKED] IN ('N','Y','O') "
+                StatusFilter = StatusFilter & " AND [TSC_CHECKED] IN ('N','Y','O') "
             Case "Verified"
-                Type = Type & " AND [TSC_CHECKED] = 'Y' AND [TSC_ENTERED] IN ('Y','J') "
+                StatusFilter = StatusFilter & " AND [TSC_CHECKED] = 'Y' AND [TSC_ENTERED] IN ('Y','J') "
             Case "Partial"
-                Type = Type & " AND [TSC_CHECKED]  IN ('N','P','O') "
+                StatusFilter = StatusFilter & " AND [TSC_CHECKED]  IN ('N','P','O') "
         End Select
 
         nsCode = hdnNSCode.Value.Trim().TrimEnd(",")
@@ -243,7 +243,7 @@ Partial Class LR_ResultPrintHome
         If BillNo <> "" Then
             Dim dt As DataTable = New LabResultBLL().GetTestDataForPrint(BillNo, nsCode, txtadvsampleno.Value.Trim.Replace("'", ""))
             If IsNothing(dt) = False Then
-                Dim dr() As DataRow = dt.Select(Type, "TGN_NO ASC")
+                Dim dr() As DataRow = dt.Select(StatusFilter, "TGN_NO ASC")
                 If dr.Count > 0 Then
                     dt = dr.CopyToDataTable
                 Else

@@ -43,17 +43,17 @@ Partial Class LR_ResultPrintHome
                 _genFn.RunScript(Me, "ShowError('Warning','No selection found');", False)
                 Exit Sub
             End If
-            Dim Iceil As Double = Val(ViewState("TotalCount"))
+            Dim TotNoOfTests As Double = Val(ViewState("TotalCount"))
             For head As Integer = 0 To dtHead.Rows.Count - 1
-                For Cnt As Integer = 1 To Iceil
+                For Cnt As Integer = 1 To TotNoOfTests
                     Dim chk As HtmlInputCheckBox
-                    Dim mychk As HtmlInputCheckBox
+                    Dim chkInterpretation As HtmlInputCheckBox
                     chk = tblitem.FindControl("chkTest_" & Cnt & "_" & head)
-                    mychk = tblitem.FindControl("chkShowInpterpretationInprint_" & Cnt & "_" & head)
-                    Dim hid As HtmlInputHidden
-                    hid = tblitem.FindControl("hidresstat_" & Cnt & "_" & head)
-                    If Not IsNothing(chk) And Not IsNothing(hid) Then
-                        If chk.Checked = True AndAlso hid.Value <> "N" Then
+                    chkInterpretation = tblitem.FindControl("chkShowInpterpretationInprint_" & Cnt & "_" & head)
+                    Dim hidstat As HtmlInputHidden
+                    hidstat = tblitem.FindControl("hidresstat_" & Cnt & "_" & head)
+                    If Not IsNothing(chk) And Not IsNothing(hidstat) Then
+                        If chk.Checked = True AndAlso hidstat.Value <> "N" Then
                             drRst = DTRst.NewRow()
                             drRst("BmcSlno") = CType(tblitem.FindControl("hidbmcslno_" & Cnt & "_" & head), HtmlInputHidden).Value
                             drRst("BmcCnt") = CType(tblitem.FindControl("hidbmccnt_" & Cnt & "_" & head), HtmlInputHidden).Value
@@ -64,7 +64,7 @@ Partial Class LR_ResultPrintHome
                             drRst("PGCODE") = CType(tblitem.FindControl("hidpgcode_" & Cnt & "_" & head), HtmlInputHidden).Value
                             drRst("SMC_SLNO") = CType(tblitem.FindControl("hidSmcslno_" & Cnt & "_" & head), HtmlInputHidden).Value
                             drRst("InterPrint") = "Y"
-                            If Not IsNothing(mychk) AndAlso mychk.Checked = False Then
+                            If Not IsNothing(chkInterpretation) AndAlso chkInterpretation.Checked = False Then
                                 drRst("InterPrint") = "N"
                             End If
                             DTRst.Rows.Add(drRst)
@@ -73,11 +73,11 @@ Partial Class LR_ResultPrintHome
                 Next
             Next
             Dim strPrint As String = ""
-            Dim _PrintMode As String = ""
+            Dim PrintMode As String = ""
             If chkLandscape.Checked Then
-                _PrintMode = "L"
+                PrintMode = "L"
             Else
-                _PrintMode = "P"
+                PrintMode = "P"
             End If
             If _SinglePagePrint = 1 Then
                 strPrint = "ResultPrintPreviewSingle.aspx?Page=ResultPreview"
@@ -86,8 +86,8 @@ Partial Class LR_ResultPrintHome
             End If
 
             If hidPrint.Value = "Printed" Then
-                strPrint = strPrint & "&PrintStat=D&Mode=" & _PrintMode
-            Else : strPrint = strPrint & "&PrintStat=N&Mode=" & _PrintMode
+                strPrint = strPrint & "&PrintStat=D&Mode=" & PrintMode
+            Else : strPrint = strPrint & "&PrintStat=N&Mode=" & PrintMode
             End If
             If chkShowInterpretation.Checked Then
                 strPrint += "&interprtn=Y"
@@ -168,17 +168,17 @@ Partial Class LR_ResultPrintHome
                 _genFn.RunScript(Me, "ShowError('Warning','No selection found');", False)
                 Exit Sub
             End If
-            Dim Iceil As Double = Val(ViewState("TotalCount"))
+            Dim TotNoOfTests As Double = Val(ViewState("TotalCount"))
             For head As Integer = 0 To dtHead.Rows.Count - 1
-                For Cnt As Integer = 1 To Iceil
+                For Cnt As Integer = 1 To TotNoOfTests
                     Dim chk As HtmlInputCheckBox
-                    Dim mychk As HtmlInputCheckBox
+                    Dim chkInterpretation As HtmlInputCheckBox
                     chk = tblitem.FindControl("chkTest_" & Cnt & "_" & head)
-                    mychk = tblitem.FindControl("chkShowInpterpretationInprint_" & Cnt & "_" & head)
-                    Dim hid As HtmlInputHidden
-                    hid = tblitem.FindControl("hidresstat_" & Cnt & "_" & head)
-                    If Not IsNothing(chk) And Not IsNothing(hid) Then
-                        If chk.Checked = True And hid.Value <> "N" Then
+                    chkInterpretation = tblitem.FindControl("chkShowInpterpretationInprint_" & Cnt & "_" & head)
+                    Dim hidstat As HtmlInputHidden
+                    hidstat = tblitem.FindControl("hidresstat_" & Cnt & "_" & head)
+                    If Not IsNothing(chk) And Not IsNothing(hidstat) Then
+                        If chk.Checked = True And hidstat.Value <> "N" Then
                             drRst = DTRst.NewRow()
                             drRst("BmcSlno") = CType(tblitem.FindControl("hidbmcslno_" & Cnt & "_" & head), HtmlInputHidden).Value
                             drRst("BmcCnt") = CType(tblitem.FindControl("hidbmccnt_" & Cnt & "_" & head), HtmlInputHidden).Value
@@ -189,7 +189,7 @@ Partial Class LR_ResultPrintHome
                             drRst("PGCODE") = CType(tblitem.FindControl("hidpgcode_" & Cnt & "_" & head), HtmlInputHidden).Value
                             drRst("SMC_SLNO") = CType(tblitem.FindControl("hidSmcslno_" & Cnt & "_" & head), HtmlInputHidden).Value
                             drRst("InterPrint") = "Y"
-                            If Not IsNothing(mychk) AndAlso mychk.Checked = False Then
+                            If Not IsNothing(chkInterpretation) AndAlso chkInterpretation.Checked = False Then
                                 drRst("InterPrint") = "N"
                             End If
                             DTRst.Rows.Add(drRst)
@@ -304,17 +304,17 @@ Partial Class LR_ResultPrintHome
                 _genFn.RunScript(Me, "ShowError('Warning','No selection found');", False)
                 Exit Sub
             End If
-            Dim Iceil As Double = Val(ViewState("TotalCount"))
+            Dim TotNoOfTests As Double = Val(ViewState("TotalCount"))
             For head As Integer = 0 To dtHead.Rows.Count - 1
-                For Cnt As Integer = 1 To Iceil
+                For Cnt As Integer = 1 To TotNoOfTests
                     Dim chk As HtmlInputCheckBox
-                    Dim mychk As HtmlInputCheckBox
+                    Dim chkInterpretation As HtmlInputCheckBox
                     chk = tblitem.FindControl("chkTest_" & Cnt & "_" & head)
-                    mychk = tblitem.FindControl("chkShowInpterpretationInprint_" & Cnt & "_" & head)
-                    Dim hid As HtmlInputHidden
-                    hid = tblitem.FindControl("hidresstat_" & Cnt & "_" & head)
-                    If Not IsNothing(chk) And Not IsNothing(hid) Then
-                        If chk.Checked = True And hid.Value <> "N" Then
+                    chkInterpretation = tblitem.FindControl("chkShowInpterpretationInprint_" & Cnt & "_" & head)
+                    Dim hidstat As HtmlInputHidden
+                    hidstat = tblitem.FindControl("hidresstat_" & Cnt & "_" & head)
+                    If Not IsNothing(chk) And Not IsNothing(hidstat) Then
+                        If chk.Checked = True And hidstat.Value <> "N" Then
                             drRst = DTRst.NewRow()
                             drRst("BmcSlno") = CType(tblitem.FindControl("hidbmcslno_" & Cnt & "_" & head), HtmlInputHidden).Value
                             drRst("BmcCnt") = CType(tblitem.FindControl("hidbmccnt_" & Cnt & "_" & head), HtmlInputHidden).Value
@@ -325,7 +325,7 @@ Partial Class LR_ResultPrintHome
                             drRst("PGCODE") = CType(tblitem.FindControl("hidpgcode_" & Cnt & "_" & head), HtmlInputHidden).Value
                             drRst("SMC_SLNO") = CType(tblitem.FindControl("hidSmcslno_" & Cnt & "_" & head), HtmlInputHidden).Value
                             drRst("InterPrint") = "Y"
-                            If Not IsNothing(mychk) AndAlso mychk.Checked = False Then
+                            If Not IsNothing(chkInterpretation) AndAlso chkInterpretation.Checked = False Then
                                 drRst("InterPrint") = "N"
                             End If
                             DTRst.Rows.Add(drRst)

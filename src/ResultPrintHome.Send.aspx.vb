@@ -10,7 +10,7 @@ Partial Public Class LR_ResultPrintHome
         Try
             hidnPtNo.Value = hidnPtNo.Value.Replace("'", "")
             Dim sPatientNo As String = hidnPtNo.Value.Trim.Replace(",", "','")
-            Dim obj As New BillingBLL
+            Dim objBilling As New BillingBLL
             Dim sbuHoCode As String = ""
             Dim sMobileNo As String = ""
             Dim sReceiverName As String = ""
@@ -31,23 +31,23 @@ Partial Public Class LR_ResultPrintHome
                     dtBill.Columns.Add("BmNo")
                     dtBill.Columns.Add("ptno")
 
-                    For Each rptItemss As RepeaterItem In RptDetails.Items
-                        If CType(rptItemss.FindControl("chkItems"), HtmlInputCheckBox).Checked = True Then
+                    For Each rptItem As RepeaterItem In RptDetails.Items
+                        If CType(rptItem.FindControl("chkItems"), HtmlInputCheckBox).Checked = True Then
                             Dim drNewRows As DataRow
                             drNewRows = dtBill.NewRow()
-                            drNewRows("BmcSlno") = CType(rptItemss.FindControl("hidBillSlno"), HtmlInputHidden).Value
-                            drNewRows("MobileNo") = CType(rptItemss.FindControl("hidMobileNo"), HtmlInputHidden).Value
-                            drNewRows("BmNo") = CType(rptItemss.FindControl("hidBillNo"), HtmlInputHidden).Value
-                            drNewRows("ptno") = CType(rptItemss.FindControl("hidPatientNo"), HtmlInputHidden).Value
+                            drNewRows("BmcSlno") = CType(rptItem.FindControl("hidBillSlno"), HtmlInputHidden).Value
+                            drNewRows("MobileNo") = CType(rptItem.FindControl("hidMobileNo"), HtmlInputHidden).Value
+                            drNewRows("BmNo") = CType(rptItem.FindControl("hidBillNo"), HtmlInputHidden).Value
+                            drNewRows("ptno") = CType(rptItem.FindControl("hidPatientNo"), HtmlInputHidden).Value
                             dtBill.Rows.Add(drNewRows)
                             dtBill.AcceptChanges()
-                        ElseIf hidBmcSlnoCommon.Value = CType(rptItemss.FindControl("hidBillSlno"), HtmlInputHidden).Value.Trim Then
+                        ElseIf hidBmcSlnoCommon.Value = CType(rptItem.FindControl("hidBillSlno"), HtmlInputHidden).Value.Trim Then
                             Dim drNewRows As DataRow
                             drNewRows = dtBill.NewRow()
-                            drNewRows("BmcSlno") = CType(rptItemss.FindControl("hidBillSlno"), HtmlInputHidden).Value
-                            drNewRows("MobileNo") = CType(rptItemss.FindControl("hidMobileNo"), HtmlInputHidden).Value
-                            drNewRows("BmNo") = CType(rptItemss.FindControl("hidBillNo"), HtmlInputHidden).Value
-                            drNewRows("ptno") = CType(rptItemss.FindControl("hidPatientNo"), HtmlInputHidden).Value
+                            drNewRows("BmcSlno") = CType(rptItem.FindControl("hidBillSlno"), HtmlInputHidden).Value
+                            drNewRows("MobileNo") = CType(rptItem.FindControl("hidMobileNo"), HtmlInputHidden).Value
+                            drNewRows("BmNo") = CType(rptItem.FindControl("hidBillNo"), HtmlInputHidden).Value
+                            drNewRows("ptno") = CType(rptItem.FindControl("hidPatientNo"), HtmlInputHidden).Value
                             dtBill.Rows.Add(drNewRows)
                             dtBill.AcceptChanges()
                         End If
@@ -63,7 +63,7 @@ Partial Public Class LR_ResultPrintHome
                                 sbuHoCode = ""
                                 sMobileNo = ""
                                 sReceiverName = ""
-                                dtPatientdetails = obj.GetPatientDetailsFromBillno(CStr(dtBill.Rows(intCnt).Item("ptno")), dtBill.Rows(intCnt).Item("BmNo").ToString(), dtBill.Rows(intCnt).Item("MobileNo").ToString())
+                                dtPatientdetails = objBilling.GetPatientDetailsFromBillno(CStr(dtBill.Rows(intCnt).Item("ptno")), dtBill.Rows(intCnt).Item("BmNo").ToString(), dtBill.Rows(intCnt).Item("MobileNo").ToString())
                                 If IsNothing(dtPatientdetails) = False AndAlso dtPatientdetails.Rows.Count > 0 Then
                                     If IsDBNull(dtPatientdetails.Rows(0).Item("MH_CODE")) = False Then
                                         sbuHoCode = CStr(dtPatientdetails.Rows(0).Item("MH_CODE"))
@@ -128,8 +128,8 @@ Partial Public Class LR_ResultPrintHome
         Try
             hidnPtNo.Value = hidnPtNo.Value.Replace("'", "")
             Dim sPatientNo As String = hidnPtNo.Value.Trim.Replace(",", "','")
-            Dim sMailID As String
-            Dim objBillNo As String = ""
+            Dim sMailedPtNo As String
+            Dim sBillNos As String = ""
             If sPatientNo.Trim.Length > 0 Then
                 Dim objPat As New PatientBLL
                 Dim dt As DataTable
@@ -147,23 +147,23 @@ Partial Public Class LR_ResultPrintHome
                     dtBill.Columns.Add("PgCode")
                     dtBill.Columns.Add("PTC_EMAIL")
                     dtBill.Columns.Add("PT_NO")
-                    For Each rptItemss As RepeaterItem In RptDetails.Items
-                        If CType(rptItemss.FindControl("chkItems"), HtmlInputCheckBox).Checked = True Then
+                    For Each rptItem As RepeaterItem In RptDetails.Items
+                        If CType(rptItem.FindControl("chkItems"), HtmlInputCheckBox).Checked = True Then
                             Dim drNewRows As DataRow
                             Dim dtLabDetailsForEmail As DataTable
                             drNewRows = dtBill.NewRow()
-                            dtLabDetailsForEmail = New PortalUserBLL().GetLabDetailsForEmail(CType(rptItemss.FindControl("hidBillSlno"), HtmlInputHidden).Value, CType(rptItemss.FindControl("hidPatientNo"), HtmlInputHidden).Value)
+                            dtLabDetailsForEmail = New PortalUserBLL().GetLabDetailsForEmail(CType(rptItem.FindControl("hidBillSlno"), HtmlInputHidden).Value, CType(rptItem.FindControl("hidPatientNo"), HtmlInputHidden).Value)
                             If dtLabDetailsForEmail.Rows.Count > 0 Then
                                 For i As Integer = 0 To dtLabDetailsForEmail.Rows.Count - 1
-                                    drNewRows("BmcSlno") = CType(rptItemss.FindControl("hidBillSlno"), HtmlInputHidden).Value
+                                    drNewRows("BmcSlno") = CType(rptItem.FindControl("hidBillSlno"), HtmlInputHidden).Value
                                     drNewRows("BmcCnt") = dtLabDetailsForEmail.Rows(i).Item("Bmc_Cnt").ToString()
-                                    drNewRows("BmNo") = CType(rptItemss.FindControl("hidBillNo"), HtmlInputHidden).Value
+                                    drNewRows("BmNo") = CType(rptItem.FindControl("hidBillNo"), HtmlInputHidden).Value
                                     drNewRows("PdCode") = dtLabDetailsForEmail.Rows(i).Item("Pd_Code").ToString()
                                     drNewRows("PdSubCode") = dtLabDetailsForEmail.Rows(i).Item("Tsc_Pdcodesub").ToString()
                                     drNewRows("RepType") = dtLabDetailsForEmail.Rows(i).Item("Pdc_Testreptype").ToString()
                                     drNewRows("PgCode") = dtLabDetailsForEmail.Rows(i).Item("PGC_DESC").ToString()
                                     drNewRows("PTC_EMAIL") = dtLabDetailsForEmail.Rows(i).Item("bmc_email")
-                                    drNewRows("PT_NO") = CType(rptItemss.FindControl("hidPatientNo"), HtmlInputHidden).Value
+                                    drNewRows("PT_NO") = CType(rptItem.FindControl("hidPatientNo"), HtmlInputHidden).Value
                                     dtBill.Rows.Add(drNewRows.ItemArray)
                                     dtBill.AcceptChanges()
                                 Next
@@ -174,10 +174,10 @@ Partial Public Class LR_ResultPrintHome
                         Session("PrintData") = dtBill
                         If dtBill.Rows.Count > 1 Then
                             For intCnt As Integer = 0 To dtBill.Rows.Count - 1
-                                If Trim(objBillNo) <> "" Then
-                                    objBillNo = objBillNo & "," & dtBill.Rows(intCnt).Item("BmNo").ToString
+                                If Trim(sBillNos) <> "" Then
+                                    sBillNos = sBillNos & "," & dtBill.Rows(intCnt).Item("BmNo").ToString
                                 Else
-                                    objBillNo = objBillNo & dtBill.Rows(intCnt).Item("BmNo").ToString
+                                    sBillNos = sBillNos & dtBill.Rows(intCnt).Item("BmNo").ToString
                                 End If
 
                                 If IsDBNull(dtBill.Rows(intCnt).Item("PTC_EMAIL")) = True Then
@@ -189,9 +189,9 @@ Partial Public Class LR_ResultPrintHome
                                         Exit Sub
                                     End If
                                 End If
-                                If sMailID <> dtBill.Rows(intCnt).Item("pt_no").ToString Then
+                                If sMailedPtNo <> dtBill.Rows(intCnt).Item("pt_no").ToString Then
                                     _genFn.RunScript(Me, "SentEmail('" & System.Web.HttpUtility.JavaScriptStringEncode(dtBill.Rows(intCnt).Item("pt_no").ToString) & "');", True)
-                                    sMailID = dtBill.Rows(intCnt).Item("pt_no").ToString
+                                    sMailedPtNo = dtBill.Rows(intCnt).Item("pt_no").ToString
                                 End If
                             Next
                         Else
@@ -204,7 +204,7 @@ Partial Public Class LR_ResultPrintHome
                                     Exit Sub
                                 End If
                             End If
-                            objBillNo = hidBmNo.Value.Trim
+                            sBillNos = hidBmNo.Value.Trim
                             _genFn.RunScript(Me, "SentEmail('" & System.Web.HttpUtility.JavaScriptStringEncode(dtBill.Rows(0).Item("pt_no").ToString) & "');", True)
                         End If
                     Else
