@@ -165,7 +165,7 @@ Partial Class LR_ResultPrintHome
                 Dim ipBillCnt As Integer = dtBills.Select("[BMC_IPOP]='I'").Count
                 Dim totalCnt As Integer = opBillCnt + ipBillCnt
                 Dim EmergencyCnt As Integer = dtBills.Select("[TSC_URGENT]='H'").Count
-                Dim PrintPendingnt As Integer = dtBills.Select("[TSC_PRINTED]='N'").Count
+                Dim PrintPendingCnt As Integer = dtBills.Select("[TSC_PRINTED]='N'").Count
                 Dim VerifiedCnt As Integer = dtBills.Select("[VERIFY_STATUS] = 0 ").Count
                 Dim PartialVerifiedCnt As Integer = dtBills.Select("[VERIFY_STATUS] > 0 ").Count
 
@@ -175,7 +175,7 @@ Partial Class LR_ResultPrintHome
                 divipbills.InnerText = ipBillCnt.ToString
                 divtotalbills.InnerText = totalCnt.ToString
                 divhpreq.InnerText = EmergencyCnt.ToString
-                divprintpend.InnerText = PrintPendingnt.ToString
+                divprintpend.InnerText = PrintPendingCnt.ToString
                 divverified.InnerText = VerifiedCnt.ToString
                 divpartiallyverified.InnerText = PartialVerifiedCnt.ToString
                 divmlc.InnerText = mlcBillCnt.ToString
